@@ -1,0 +1,72 @@
+Imports System.Security.AccessControl
+Imports Microsoft.Win32
+Imports System.text.RegularExpressions
+
+Public Class RegistryUtilities
+    ''' <summary>
+    ''' A rename is a copy followed by deleting the old tree, so both keys exist until the delete.
+    ''' </summary>
+    Public Shared Function RenameSubKey( _
+        ByVal parentKey As RegistryKey, _
+        ByVal subKeyName As String, _
+        ByVal newSubKeyName As String) As Boolean
+
+        Try
+            CopyKey(parentKey, subKeyName, newSubKeyName)
+            parentKey.DeleteSubKeyTree(subKeyName)
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return False
+        End Try
+    End Function
+
+    Public Shared Function CopyKey( _
+        ByVal parentKey As RegistryKey, _
+        ByVal keyNameToCopy As String, _
+        ByVal newKeyName As String) As Boolean
+
+        Try
+            ' parentKey must be opened writable. CreateSubKey opens an existing key, so copying
+            ' onto one merges: same-named values are overwritten and others kept.
+            Dim destinationKey As RegistryKey = parentKey.CreateSubKey(newKeyName)
+            Dim sourceKey As RegistryKey = parentKey.OpenSubKey(keyNameToCopy)
+            RecurseCopyKey(sourceKey, destinationKey)
+            Return True
+        Catch ex As Exception
+
+            MsgBox(ex.Message)
+            Return False
+        End Try
+    End Function
+
+    Public Shared Sub RecurseCopyKey( _
+        ByVal sourceKey As RegistryKey, _
+        ByVal destinationKey As RegistryKey)
+
+        Try
+            ' Copy all the values from source to destination
+
+            For Each valueName As String In sourceKey.GetValueNames()
+                ' For ExpandString values, GetValue returns the text with variables already
+                ' expanded, and that text is what gets written.
+                Dim objValue As Object = sourceKey.GetValue(valueName)
+                Dim valKind As RegistryValueKind = sourceKey.GetValueKind(valueName)
+                ' Passing the kind keeps the original type, such as DWord or MultiString, instead
+                ' of letting SetValue infer one.
+                destinationKey.SetValue(valueName, objValue, valKind)
+            Next
+
+            ' Copy (recurse) all subkeys
+            For Each sourceSubKeyName As String In sourceKey.GetSubKeyNames()
+                Dim sourceSubKey As RegistryKey = sourceKey.OpenSubKey(sourceSubKeyName)
+                Dim destSubKey As RegistryKey = destinationKey.CreateSubKey(sourceSubKeyName)
+                ' Each level catches its own errors, so a failing subkey is reported and its
+                ' siblings are still copied.
+                RecurseCopyKey(sourceSubKey, destSubKey)
+            Next
+        Catch exception As Exception
+            MsgBox(exception.Message)
+        End Try
+    End Sub
+End Class

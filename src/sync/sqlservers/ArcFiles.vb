@@ -1,0 +1,127 @@
+Namespace sync.sqlservers
+Public Class ArcFiles
+
+    Public ReadOnly Property ArcMain1() As String
+        Get
+            ' The control must sit on a CopyArcs form; the path is read from its Arc1 box on every
+            ' call.
+            Dim frm As CopyArcs = Me.ParentForm
+            Return frm.Arc1.Text
+        End Get
+    End Property
+
+    Public Sub Fill(ParentArcID As Int64)
+        ' Clearing first makes a refill for another ParentArcID replace the rows rather than add
+        ' to them.
+        Me.Program_ArcFoldersTableAdapter.ClearBeforeFill = True
+        Me.Program_ArcFoldersTableAdapter.Fill(MyPrograms.Program_ArcFolders, ParentArcID)
+    End Sub
+
+    Private Sub ArcFiles_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        BindingNavigator2.BindingSource = ProgramArcFoldersBindingSource
+        SetColor_GridRow()
+    End Sub
+
+    Private Sub ListArcBindingSource_CurrentItemChanged(sender As Object, e As EventArgs)
+        Dim drv As DataRowView = TryCast(ProgramArcFoldersBindingSource.Current(), DataRowView)
+        If drv.Row.RowState = DataRowState.Modified Or drv.Row.RowState = DataRowState.Added Then
+
+            Dim row As MyPrograms.Program_ArcFoldersRow = drv.Row
+            Program_ArcFoldersTableAdapter.Update(row)
+        End If
+    End Sub
+
+    Private Sub BindingNavigatorDeleteItem_Click(sender As System.Object, e As System.EventArgs)
+        If sender.text = "Удалить" AndAlso MsgBox("Удалить запись?", MsgBoxStyle.OkCancel + MsgBoxStyle.Information, "Админ") = MsgBoxResult.Ok Then
+            Dim drv As DataRowView = TryCast(BindingSource1.Current(), DataRowView)
+            Dim row As MyPrograms.Program_ArcFoldersRow = drv.Row
+            Me.Program_ArcFoldersTableAdapter.Delete(row.ArcID)
+        End If
+    End Sub
+
+    Private Sub DataGridView1_DoubleClick(sender As Object, e As System.EventArgs) Handles DataGridView1.DoubleClick
+        Dim drv As DataRowView = TryCast(ProgramArcFoldersBindingSource.Current(), DataRowView)
+        Dim row As MyPrograms.Program_ArcFoldersRow = TryCast(drv.Row, MyPrograms.Program_ArcFoldersRow)
+        Dim frm As New CopyFolder()
+        frm.Arc1.Text = ArcMain1
+        frm.Arc2.Text = row.FolderArc
+        frm.Show()
+    End Sub
+
+    Private Sub SetColor_GridRow()
+        Dim dgvrow As DataGridViewRow
+
+        For Each dgvrow In DataGridView1.Rows
+            If Not dgvrow.IsNewRow Then
+                ' Rows with a null flag are skipped and keep their current colour.
+                If dgvrow.Cells(0).Value IsNot System.DBNull.Value Then
+                    If dgvrow.Cells(0).Value = True Then
+                        dgvrow.DefaultCellStyle.BackColor = Color.FromArgb(192, 255, 192)
+                    Else
+                        dgvrow.DefaultCellStyle.BackColor = Color.White
+                    End If
+                End If
+            End If
+        Next
+    End Sub
+
+    Public Function Arcs_Copy(Optional flagCopyAll As Boolean = True) As Int64
+        If flagCopyAll Then
+            Dim r As DataGridViewRow
+            Dim row As MyPrograms.Program_ArcFoldersRow
+            For Each r In DataGridView1.Rows
+                If Not r.IsNewRow Then
+                    row = TryCast(r.DataBoundItem.row, MyPrograms.Program_ArcFoldersRow)
+                    If Not row Is Nothing Then
+                        ' Rows that are switched off, or whose folder matches the main archive
+                        ' ignoring case, are skipped so the archive is never copied onto itself.
+                        If row.IsOn And Not ArcMain1.ToLower = row.FolderArc.ToLower Then
+                            Dim frm As New CopyFolder
+                            frm.Arc1.Text = ArcMain1
+                            frm.Arc2.Text = row.FolderArc
+                            Dim countcopy = frm.StartCopy()
+
+                            Dim mess$ = countcopy & " файлов скопировано"
+                            Program_ArcFoldersTableAdapter.UpdateStatus(mess, Now, row.ArcID)
+                            ' Cell 3 is the StatusArc column in the grid's column order, so the
+                            ' new status shows without a refill.
+                            r.Cells(3).Value = mess
+                        End If
+                    End If
+                End If
+            Next
+            MsgBox("Данные скопированы!", MsgBoxStyle.Information, "Администратор")
+        Else
+            ' With flagCopyAll False, only the current row's copy window opens, as on a
+            ' double-click.
+            DataGridView1_DoubleClick(Nothing, Nothing)
+        End If
+
+    End Function
+    Public Function Arcs_Info() As Int64
+        Dim r As DataGridViewRow
+        Dim row As MyPrograms.Program_ArcFoldersRow
+        For Each r In DataGridView1.Rows
+            If Not r.IsNewRow Then
+                row = TryCast(r.DataBoundItem.row, MyPrograms.Program_ArcFoldersRow)
+                If Not row Is Nothing Then
+                    ' Same filter as in Arcs_Copy: only enabled folders that differ from the main
+                    ' archive, ignoring case.
+                    If row.IsOn And Not ArcMain1.ToLower = row.FolderArc.ToLower Then
+                        Dim Kol = AsyncArcInfo.Main(ArcMain1, row.FolderArc)
+
+                        Dim mess$ = "OK"
+                        ' A count of zero means every file is current, so the status stays "OK".
+                        If Kol <> 0 Then
+                            mess = Kol & " файлам требуется обновление"
+                        End If
+                        Program_ArcFoldersTableAdapter.UpdateStatus(mess, Now, row.ArcID)
+                        r.Cells(3).Value = mess
+                    End If
+                End If
+            End If
+        Next
+        MsgBox("Данные получены!", MsgBoxStyle.Information, "Администратор")
+    End Function
+End Class
+End Namespace
