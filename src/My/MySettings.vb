@@ -16,10 +16,10 @@ Namespace My
             Try
                 ' Only a change of DatabaseName rebuilds the connection strings.
                 If e.PropertyName = "DatabaseName" Then
-                    ' CodeBase is a file URI. Uri.LocalPath turns its folder part into a normal
-                    ' local path.
-                    Dim path As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase)
-                    path = New Uri(path).LocalPath
+                    ' CodeBase is a file URI. Uri.LocalPath turns it into a normal local path, whose
+                    ' folder is taken.
+                    Dim path As String = System.Reflection.Assembly.GetExecutingAssembly().CodeBase
+                    path = System.IO.Path.GetDirectoryName(New Uri(path).LocalPath)
                     ' Connection strings that use |DataDirectory| resolve against this App_Data
                     ' folder.
                     AppDomain.CurrentDomain.SetData("DataDirectory", path & "\App_Data")
@@ -47,6 +47,7 @@ Namespace My
                     Else
                         MyBase.Item("LOGConnectionString") = String.Format(StrConnection, DatabaseName)
                     End If
+                    ConnectionString = String.Format(StrConnection, DatabaseName)
                 End If
             Catch ex As Exception
                 ' Errors are shown instead of thrown, so settings loading is not interrupted.

@@ -36,9 +36,9 @@ Public Class Setup
     Public Shared ReadOnly Property GetPathApplication(FileName As String) As String
         Get
             If FileName.StartsWith(".\") Then FileName = FileName.Substring(2)
-            Dim codeBase As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase)
+            Dim codeBase As String = System.Reflection.Assembly.GetExecutingAssembly().CodeBase
             Dim uriBase As Uri = New Uri(codeBase)
-            codeBase = uriBase.LocalPath
+            codeBase = Path.GetDirectoryName(uriBase.LocalPath)
             Return Path.Combine(codeBase, FileName)
         End Get
     End Property

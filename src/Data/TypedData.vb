@@ -1,0 +1,105 @@
+Imports System.ComponentModel
+Imports System.Reflection
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' Base of the typed tables: the table name and its columns ("Name:Type", Type from System),
+''' rows of type TRow, Count and a typed indexer, as the generated typed DataSets give them.
+''' </summary>
+Public MustInherit Class TypedTable(Of TRow As DataRow)
+    Inherits TypedTableBase(Of TRow)
+
+    Protected Sub New(ByVal Name As String, ByVal ParamArray Columns() As String)
+        TableName = Name
+        For Each column As String In Columns
+            Dim part() As String = column.Split(":"c)
+            Me.Columns.Add(part(0), Type.GetType("System." & part(1)))
+        Next
+    End Sub
+
+    Public ReadOnly Property Count As Integer
+        Get
+            Return Rows.Count
+        End Get
+    End Property
+
+    Default Public ReadOnly Property Item(ByVal index As Integer) As TRow
+        Get
+            Return Rows(index)
+        End Get
+    End Property
+
+    Protected Overrides Function GetRowType() As Type
+        Return GetType(TRow)
+    End Function
+
+    Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
+        Return Activator.CreateInstance(GetType(TRow), BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {builder}, Nothing)
+    End Function
+End Class
+
+''' <summary>
+''' Base of the table adapters. The settings database is an SQLite file here: the Jet-style
+''' connection string of My.Settings names it by its Data Source, and the other keys are ignored.
+''' Values reach the SQL only as parameters ("?" in their order).
+''' </summary>
+Public MustInherit Class SqliteTableAdapter
+    Inherits Component
+
+    Friend Property Connection As SqliteConnection
+    Public Property ClearBeforeFill As Boolean = True
+
+    Protected Sub New(ByVal ConnectionString As String)
+        Connection = New SqliteConnection(ConnectionString)
+    End Sub
+
+    Private Function NewCommand(ByVal Sql As String, ByVal Values() As Object) As SqliteCommand
+        Dim cmd As New SqliteCommand(Sql, Connection)
+        For Each value As Object In Values
+            cmd.Parameters.Add(New SqliteParameter With {.Value = If(value, DBNull.Value)})
+        Next
+        Return cmd
+    End Function
+
+    Protected Function FillTable(ByVal Table As DataTable, ByVal Sql As String, ByVal ParamArray Values() As Object) As Integer
+        If ClearBeforeFill Then Table.Clear()
+        Using cmd As SqliteCommand = NewCommand(Sql, Values), da As New SqliteDataAdapter(cmd)
+            Return da.Fill(Table)
+        End Using
+    End Function
+
+    Protected Function Execute(ByVal Sql As String, ByVal ParamArray Values() As Object) As Integer
+        Using cmd As SqliteCommand = NewCommand(Sql, Values)
+            Connection.Open()
+            Try
+                Return cmd.ExecuteNonQuery()
+            Finally
+                Connection.Close()
+            End Try
+        End Using
+    End Function
+
+    Protected Function Scalar(ByVal Sql As String, ByVal ParamArray Values() As Object) As Object
+        Using cmd As SqliteCommand = NewCommand(Sql, Values)
+            Connection.Open()
+            Try
+                Return cmd.ExecuteScalar()
+            Finally
+                Connection.Close()
+            End Try
+        End Using
+    End Function
+
+    ''' <summary>Writes an edited, added or deleted row back to the table it was read from.</summary>
+    Public Function Update(ByVal Row As DataRow) As Integer
+        Using da As New SqliteDataAdapter("SELECT * FROM [" & Row.Table.TableName & "]", Connection), cb As New SqliteCommandBuilder(da)
+            cb.ConflictOption = ConflictOption.OverwriteChanges
+            Return da.Update({Row})
+        End Using
+    End Function
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then Connection.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
+End Class
