@@ -127,12 +127,10 @@ Partial Class CatalogMenu
         Me.ComboBox_Setting.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ComboBox_Setting.Font = New System.Drawing.Font("Arial Narrow", 10.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.ComboBox_Setting.FormattingEnabled = True
-        Me.ComboBox_Setting.Items.AddRange(New Object() {"setting.mdb"})
         Me.ComboBox_Setting.Location = New System.Drawing.Point(0, 78)
         Me.ComboBox_Setting.Name = "ComboBox_Setting"
         Me.ComboBox_Setting.Size = New System.Drawing.Size(214, 30)
         Me.ComboBox_Setting.TabIndex = 2
-        Me.ComboBox_Setting.Text = "setting.mdb"
         '
         'LogoCatalog
         '

@@ -114,10 +114,10 @@ Public Class ProgramInfo
                 NumberVersion.ValueMember = "Key"
 
             End If
-            If Not (App.SelectedProgram Is Nothing) AndAlso App.SelectedProgram.Contains(r.AdID) Then
+            If Not (App.SelectedProgram Is Nothing) AndAlso App.SelectedProgram.Contains(r.ProgramID) Then
                 ' The saved value is matched against the Key of each entry, because ValueMember is
                 ' "Key".
-                NumberVersion.SelectedValue = App.SelectedProgram(r.AdID)
+                NumberVersion.SelectedValue = App.SelectedProgram(r.ProgramID)
             End If
             SetColor(r)
         Else
@@ -184,7 +184,7 @@ Public Class ProgramInfo
 
             If Not (NumberVersion.SelectedValue Is Nothing) And Not Prog Is Nothing Then
                 kvp_select = CType(NumberVersion.SelectedItem, KeyValuePair(Of String, String))
-                App.SelectedProgram(Prog.AdID) = kvp_select.Key
+                App.SelectedProgram(Prog.ProgramID) = kvp_select.Key
                 SetColor(Prog)
             End If
             ' Moving focus away also keeps later changes made in code from being saved as the

@@ -251,7 +251,7 @@ Public Class ProgramList
     ''' "0012 Sklad", first token "0012", which matches AdID 12. Returns "" when FileZip is null,
     ''' nothing matches, or anything throws (missing folder, numeric overflow).
     ''' </summary>
-    Public Function Program_OutFolder(ByVal prog As ProgramFilesRow) As String
+    Public Shared Function Program_OutFolder(ByVal prog As ProgramFilesRow) As String
         Program_OutFolder = ""
         Try
             If prog.IsFileZipNull Then

@@ -79,7 +79,7 @@ Partial Class MainForm
         Me.Update_Reload = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripMenuItem()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
-        Me.CatalogMenu2 = New galdelix.Win.CatalogMenu()
+        Me.CatalogMenu2 = New Global.CatalogMenu()
         Me.StatusStrip1.SuspendLayout()
         Me.MenuStrip1.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -556,8 +556,8 @@ Partial Class MainForm
     Friend WithEvents Update_Exists As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SettingAccess As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CreateIcoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CatalogMenu1 As galdelix.Win.CatalogMenu
-    Friend WithEvents CatalogMenu2 As galdelix.Win.CatalogMenu
+    Friend WithEvents CatalogMenu1 As Global.CatalogMenu
+    Friend WithEvents CatalogMenu2 As Global.CatalogMenu
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
 
 End Class

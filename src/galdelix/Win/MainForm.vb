@@ -199,7 +199,7 @@ Partial Public Class MainForm
                 ProgramID = argument(2)
 
                 'если запускаем программу
-                Dim success As Boolean = Setup.ProgActivate(, ProgramID, True)
+                Dim success As Boolean = Setup.ProgActivate(Nothing, ProgramID, True)
                 If success Then
                     Me.Close()
                 Else
@@ -211,7 +211,7 @@ Partial Public Class MainForm
                 ProgramID = argument(2)
 
                 'если запускаем программу
-                Dim success As Boolean = Setup.ProgActivate(, ProgramID, True)
+                Dim success As Boolean = Setup.ProgActivate(Nothing, ProgramID, True)
             End If
 
         End If

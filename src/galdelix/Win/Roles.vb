@@ -78,7 +78,7 @@ Public Class Roles
                         blResult(Flag) = True
                     Else
                         blResult(Flag) = False
-                        For Each data In Split(ListData, ";")
+                        For Each data As String In Split(ListData, ";")
                             data = Trim(data)
                             If data <> "" Then
                                 If IsMember(Flag, data) Then

@@ -28,7 +28,7 @@ Partial Class ArcFiles
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
         Me.ProgramArcFoldersBindingSource = New System.Windows.Forms.BindingSource(Me.components)
-        Me.MyPrograms = New sync.sqlservers.MyPrograms()
+        Me.MyPrograms = New Global.MyPrograms()
         Me.BindingNavigator2 = New System.Windows.Forms.BindingNavigator(Me.components)
         Me.BindingNavigatorAddNewItem1 = New System.Windows.Forms.ToolStripButton()
         Me.BindingNavigatorCountItem1 = New System.Windows.Forms.ToolStripLabel()
@@ -52,7 +52,7 @@ Partial Class ArcFiles
         Me.BindingNavigatorMoveNextItem = New System.Windows.Forms.ToolStripButton()
         Me.BindingNavigatorMoveLastItem = New System.Windows.Forms.ToolStripButton()
         Me.BindingNavigatorSeparator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Program_ArcFoldersTableAdapter = New sync.sqlservers.MyProgramsTableAdapters.Program_ArcFoldersTableAdapter()
+        Me.Program_ArcFoldersTableAdapter = New Global.MyProgramsTableAdapters.Program_ArcFoldersTableAdapter()
         Me.IsOn = New System.Windows.Forms.DataGridViewCheckBoxColumn()
         Me.FolderArcDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DescriptionArcDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -400,9 +400,9 @@ Partial Class ArcFiles
     Friend WithEvents BindingNavigatorMoveNextItem1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents BindingNavigatorMoveLastItem1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents BindingNavigatorSeparator5 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents MyPrograms As sync.sqlservers.MyPrograms
+    Friend WithEvents MyPrograms As Global.MyPrograms
     Friend WithEvents ProgramArcFoldersBindingSource As System.Windows.Forms.BindingSource
-    Friend WithEvents Program_ArcFoldersTableAdapter As sync.sqlservers.MyProgramsTableAdapters.Program_ArcFoldersTableAdapter
+    Friend WithEvents Program_ArcFoldersTableAdapter As Global.MyProgramsTableAdapters.Program_ArcFoldersTableAdapter
     Friend WithEvents IsOn As System.Windows.Forms.DataGridViewCheckBoxColumn
     Friend WithEvents FolderArcDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DescriptionArcDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
