@@ -41,7 +41,7 @@ Namespace DataSetLOGTableAdapters
         End Sub
 
         Public Function Fill(ByVal dataTable As DataSetLOG.Program_LogDataTable) As Integer
-            Return FillTable(dataTable, "SELECT * FROM [Program Log] ORDER BY LogID DESC")
+            Return FillTable(dataTable, "SELECT LogID, LogDate, LogNote, LogCaption, LogComputer, LogUser, LogSource, LogCategory, LogStatusID, IFNULL(LogDescription, LogNote) AS LogDescription FROM [Program Log] ORDER BY LogID DESC")
         End Function
 
         Public Function Insert(ByVal LogComputer As String, ByVal LogUser As String, ByVal LogSource As String, ByVal LogDate As Date,

@@ -33,6 +33,8 @@ Partial Public Class MainForm
             ' rolls back to December of the previous year. The first timer tick with AutoBackup =
             ' 1 therefore starts a backup at once.
             CurrentTime = DateSerial(Year(Now), Month(Now) - 1, 1)
+            MenuStrip1.Visible = True
+            AdminToolStripMenuItem.Visible = Roles.IsAdmin
 
             formSplashScreen.PrintStatusInfo("Запускаем архивацию...")
 
