@@ -63,8 +63,12 @@ Public MustInherit Class SqliteTableAdapter
 
     Protected Function FillTable(ByVal Table As DataTable, ByVal Sql As String, ByVal ParamArray Values() As Object) As Integer
         If ClearBeforeFill Then Table.Clear()
-        Using cmd As SqliteCommand = NewCommand(Sql, Values), da As New SqliteDataAdapter(cmd)
-            Return da.Fill(Table)
+        Using cmd As SqliteCommand = NewCommand(Sql, Values), da As New SqliteDataAdapter(cmd), rows As New DataTable
+            FillTable = da.Fill(rows)
+            ' The rows are added one by one: a grid under Mono does not redraw after a bulk load.
+            For Each row As DataRow In rows.Rows
+                Table.ImportRow(row)
+            Next
         End Using
     End Function
 
