@@ -24,7 +24,7 @@ Public Class AsyncArcDeleteMethod
                 If IO.File.Exists(file2) Then
                     ' Files bypass the Recycle Bin. A dialog appears only on error, and cancelling
                     ' it throws nothing.
-                    My.Computer.FileSystem.DeleteFile(file2, FileIO.UIOption.OnlyErrorDialogs, _
+                    FileIO.FileSystem.DeleteFile(file2, FileIO.UIOption.OnlyErrorDialogs, _
                         FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
                 End If
 

@@ -126,7 +126,7 @@ Public Class AsyncFileBackup
     'Удаляем файл 
     Public Sub ArcDeleteFile(ByVal FullName As String)
         Try
-            My.Computer.FileSystem.DeleteFile(FullName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            FileIO.FileSystem.DeleteFile(FullName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
             FolderZip = System.IO.Path.GetDirectoryName(FullName)
             ArcWriteLog("Deleted", FullName)
         Catch ex As Exception

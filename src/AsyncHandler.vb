@@ -14,7 +14,7 @@ Public Class AsyncBody
         Try
             ' AllDialogs shows the shell copy dialogs. Any failure, including a cancel that
             ' throws, becomes a False result instead of an exception.
-            My.Computer.FileSystem.CopyFile(Arc1, Arc2, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
+            FileIO.FileSystem.CopyFile(Arc1, Arc2, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
         Catch ex As Exception
             Return False
         End Try

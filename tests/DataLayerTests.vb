@@ -38,7 +38,7 @@ Public Class DataLayerTests
             Assert.Equal(2, ta.GetProgramByAddID(2)(0).ProgramID)
             Dim menu As New MyPrograms.ProgramFilesDataTable
             ta.Fill(menu, 10)
-            Assert.Equal({2, 12, 13}, menu.Select(Function(r) r.ProgramID).ToArray)
+            Assert.Equal({2, 12, 13, 14}, menu.Select(Function(r) r.ProgramID).ToArray)
             Assert.False(ta.GetProgramByID(13)(0).IsOn)
             ta.UpdateIsOn(True, 13)
             Assert.True(ta.GetProgramByID(13)(0).IsOn)
@@ -50,7 +50,7 @@ Public Class DataLayerTests
         Using ta As New ProgramFoldersTableAdapter
             Dim folders As New MyPrograms.ProgramFoldersDataTable
             ta.Fill(folders)
-            Assert.Equal("~\Distrib\", folders.FindByFolderID(1).Folder)
+            Assert.Equal("{DISTRIB_BY_IP}", folders.FindByFolderID(3).Folder)
             Assert.Null(folders.FindByFolderID(99))
         End Using
         Using ta As New DataSetArcTableAdapters.Program_ParametersTableAdapter

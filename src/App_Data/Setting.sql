@@ -41,15 +41,23 @@ INSERT INTO ProgramGroups (GroupID, ParentID, SortPos, GroupName, GroupNameFull,
     (11, 10, 1, 'Офис', 'Офисные программы', ''),
     (12, 10, 2, 'Сервис', 'Сервисные программы', '');
 
--- Folders: 1 the distribution of zips beside the program, 2 the applications in the user's home.
+-- Folders: the distribution of zips beside the program (1; 3 and its parent 4 when no client IP
+-- range matches), the applications (2), the catalog's own folder (6), a web distribution (5).
 INSERT INTO ProgramFolders (FolderID, ParentFolderID, Folder) VALUES
-    (1, 0, '~\Distrib\'),
-    (2, 0, '%HOME%/Каталог программ/Программы/');
+    (1, 0, @AppDir || 'Distrib/'),
+    (2, 0, @AppDir || 'Programs/'),
+    (3, 4, '{DISTRIB_BY_IP}'),
+    (4, 0, @AppDir || 'Distrib/'),
+    (5, 0, 'http://127.0.0.1:8790/'),
+    (6, 0, @AppDir);
 
-INSERT INTO ProgramFiles (ProgramID, AdID, GroupID, FolderAppID, FolderZipID, FavoritePos, Text, ToolTipText, Description, Tag, FileApp, Params, FileZip) VALUES
-    (2, 2, 12, 2, 1, 0, 'Каталог программ', 'Каталог программ', 'Каталог программ: установка, запуск и обновление программ.', 'setup', '', '', '0002_Каталог программ.zip'),
-    (12, 12, 11, 2, 1, 1, 'Склад', 'Учёт товаров на складе', 'Учёт товаров на складе.', '', '.\0012_Склад/sklad.sh', '".\0012_Склад/склад.txt"', '0012_Склад.zip'),
-    (13, 13, 12, 2, 1, 0, 'Блокнот', 'Записная книжка', 'Записная книжка.', '', '.\0013_Блокнот/notes.sh', '".\0013_Блокнот/заметки.txt"', '0013_Блокнот.zip');
+-- The sample programs are shell scripts started by /bin/sh, the way an Access program is a
+-- database started by msaccess.exe.
+INSERT INTO ProgramFiles (ProgramID, AdID, GroupID, FolderAppID, FolderZipID, FavoritePos, Text, ToolTipText, Description, Tag, FileApp, Params, FileZip, WebProg, WebBuy) VALUES
+    (2, 2, 12, 6, 1, 0, 'Каталог программ', 'Каталог программ', 'Каталог программ: установка, запуск и обновление программ.', 'setup', '', '', '0002_Каталог программ.zip', NULL, NULL),
+    (12, 12, 11, 2, 1, 1, 'Склад', 'Учёт товаров на складе', 'Учёт товаров на складе.', '', '/bin/sh', '".\0012_Склад/sklad.sh"', '0012_Склад.zip', 'http://www.sklad.example/{ADId}', 'http://www.sklad.example/buy/{ADId}'),
+    (13, 13, 12, 2, 3, 0, 'Блокнот', 'Записная книжка', 'Записная книжка.', '', '/bin/sh', '".\0013_Блокнот/notes.sh"', '0013_Блокнот.zip', NULL, NULL),
+    (14, 14, 12, 2, 5, 0, 'Справочник', 'Справочник с сайта', 'Справочник, загружаемый с веб-сервера.', '', '/bin/sh', '".\0014_Справочник/spravka.sh"', '0014_Справочник.zip', NULL, NULL);
 
 INSERT INTO [Program Roles] VALUES ('Администраторы', 'Administrators;Администраторы;root');
 

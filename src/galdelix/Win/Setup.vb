@@ -662,7 +662,7 @@ setbyip:
         Try
             DownloadFile = False
             If System.IO.File.Exists(SafeFileName) Then
-                My.Computer.FileSystem.DeleteFile(SafeFileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                FileIO.FileSystem.DeleteFile(SafeFileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
             End If
             Dim r As Regex = New Regex("(http|ftp|https):\/\/[\S]+")
             If r.IsMatch(FileName) Then
@@ -673,7 +673,7 @@ setbyip:
                 pb.Dispose()
 
             Else
-                My.Computer.FileSystem.CopyFile(FileName, SafeFileName, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.DoNothing)
+                FileIO.FileSystem.CopyFile(FileName, SafeFileName, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.DoNothing)
 
                 DownloadFile = True
             End If
