@@ -33,7 +33,8 @@ Public Class DataLayerTests
             Dim row As MyPrograms.ProgramFilesRow = ta.GetProgramByID(12)(0)
             Assert.Equal("Склад", row.Text)
             Assert.Equal(10, row.ParentID)
-            Assert.True(row.IsWebProgNull)
+            Assert.False(row.IsWebProgNull)
+            Assert.True(ta.GetProgramByID(13)(0).IsWebProgNull)
             Assert.Equal(0, ta.GetProgramByID(999).Count)
             Assert.Equal(2, ta.GetProgramByAddID(2)(0).ProgramID)
             Dim menu As New MyPrograms.ProgramFilesDataTable
