@@ -51,13 +51,12 @@ INSERT INTO ProgramFolders (FolderID, ParentFolderID, Folder) VALUES
     (5, 0, 'http://127.0.0.1:8790/'),
     (6, 0, @AppDir);
 
--- The sample programs are shell scripts started by /bin/sh, the way an Access program is a
--- database started by msaccess.exe.
+-- The sample programs: program.exe in each one's folder, given its data file.
 INSERT INTO ProgramFiles (ProgramID, AdID, GroupID, FolderAppID, FolderZipID, FavoritePos, Text, ToolTipText, Description, Tag, FileApp, Params, FileZip, WebProg, WebBuy) VALUES
     (2, 2, 12, 6, 1, 0, 'Каталог программ', 'Каталог программ', 'Каталог программ: установка, запуск и обновление программ.', 'setup', '', '', '0002_Каталог программ.zip', NULL, NULL),
-    (12, 12, 11, 2, 1, 1, 'Склад', 'Учёт товаров на складе', 'Учёт товаров на складе.', '', '/bin/sh', '".\0012_Склад/sklad.sh"', '0012_Склад.zip', 'http://www.sklad.example/{ADId}', 'http://www.sklad.example/buy/{ADId}'),
-    (13, 13, 12, 2, 3, 0, 'Блокнот', 'Записная книжка', 'Записная книжка.', '', '/bin/sh', '".\0013_Блокнот/notes.sh"', '0013_Блокнот.zip', NULL, NULL),
-    (14, 14, 12, 2, 5, 0, 'Справочник', 'Справочник с сайта', 'Справочник, загружаемый с веб-сервера.', '', '/bin/sh', '".\0014_Справочник/spravka.sh"', '0014_Справочник.zip', NULL, NULL);
+    (12, 12, 11, 2, 1, 1, 'Склад', 'Учёт товаров на складе', 'Учёт товаров на складе.', '', '.\0012_Склад/program.exe', '".\0012_Склад/Склад.txt"', '0012_Склад.zip', 'http://www.sklad.example/{ADId}', 'http://www.sklad.example/buy/{ADId}'),
+    (13, 13, 12, 2, 3, 0, 'Блокнот', 'Записная книжка', 'Записная книжка.', '', '.\0013_Блокнот/program.exe', '".\0013_Блокнот/Заметки.txt"', '0013_Блокнот.zip', NULL, NULL),
+    (14, 14, 12, 2, 5, 0, 'Справочник', 'Справочник с сайта', 'Справочник, загружаемый с веб-сервера.', '', '.\0014_Справочник/program.exe', '".\0014_Справочник/Справочник.txt"', '0014_Справочник.zip', NULL, NULL);
 
 INSERT INTO [Program Roles] VALUES ('Администраторы', 'Administrators;Администраторы;root');
 

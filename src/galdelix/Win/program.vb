@@ -11,6 +11,8 @@ Public Class Programs
                                       Optional ByVal IsFavorite As Boolean = False) As Long
         MainForm.Cursor = Cursors.WaitCursor
         myListView.SuspendLayout()
+        ' Without BeginUpdate Mono lays the icons out at each group added, and fails part-way.
+        myListView.BeginUpdate()
         Try
             Dim ProgramGroupsTableAdapter As New MyProgramsTableAdapters.ProgramGroupsTableAdapter
             Dim ProgramFilesTableAdapter As New MyProgramsTableAdapters.ProgramFilesTableAdapter
@@ -104,6 +106,7 @@ Public Class Programs
             ProgramFilesTableAdapter.Dispose()
         Catch ex As Exception
         End Try
+        myListView.EndUpdate()
         myListView.ResumeLayout(False)
         MainForm.Cursor = Cursors.Default
     End Function
