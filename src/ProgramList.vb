@@ -47,6 +47,10 @@ Public Class ProgramList
                     FileLogo2 = FileLogo1
                 End If
             End If
+            ' The items the designer hides are the administrators' tools.
+            For Each item As ToolStripItem In {MenuItem_SaveFavorite, ToolStripMenuItem_RestoreFavorite, MenuItem_CreateIcon, MenuItem_UpdateProgram, MenuItem_OpenMainFolder, MenuProgramInstall}
+                item.Visible = galdelix.Win.Roles.IsAdmin
+            Next
             ' Docked fill so it fills Panel_Caption when swapped in.
             ProgramInfo1.Dock = DockStyle.Fill
             ProgramInfo1.AutoSize = True

@@ -43,7 +43,7 @@ Namespace IWshRuntimeLibrary
         End Sub
 
         Public Sub Save()
-            Directory.CreateDirectory(Path.GetDirectoryName(FullName))
+            Directory.CreateDirectory(Path.GetDirectoryName(FullName.Replace("\"c, "/"c)))
             File.WriteAllLines(FullName, {"TargetPath=" & TargetPath, "Arguments=" & Arguments, "WindowStyle=" & WindowStyle,
                                           "Description=" & Description, "WorkingDirectory=" & WorkingDirectory, "IconLocation=" & IconLocation})
         End Sub
