@@ -185,6 +185,10 @@ Partial Public Class MainForm
     End Sub
     'добавляем к компьютеру приложение при его запуске
     Private Sub MainForm_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
+        ' Shown comes once in .NET; Mono raises it again when the hidden form is shown after /r.
+        Static WasShown As Boolean
+        If WasShown Then Exit Sub
+        WasShown = True
         ' Element 0 is the exe path, so "vkmain.exe /r 3" gives 3 elements: switch at 1, program
         ' ID at 2.
         Dim argument() As String = System.Environment.GetCommandLineArgs()
