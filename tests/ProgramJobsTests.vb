@@ -1,0 +1,171 @@
+Imports System.IO
+Imports MyProgramsTableAdapters
+
+''' <summary>
+''' The catalog's work on programs, on the sample distribution the build made: install and start,
+''' update, working versions, favourites and chosen versions on disk, downloads, the catalog's
+''' own update, and the rules these rest on.
+''' </summary>
+<Collection("Program")>
+Public Class ProgramJobsTests
+    Implements IDisposable
+
+    Private ReadOnly Data As New TestData
+
+    Public Sub New()
+        Data.CopyDistribution()
+        Data.Query("UPDATE [Program Parameters] SET ParameterValue = ? WHERE Parameter = ?", Path.Combine(Data.Folder, "user"), "App.UserFolder")
+    End Sub
+
+    Private Shared Function Program(ByVal ProgramID As Integer) As MyPrograms.ProgramFilesRow
+        Using ta As New ProgramFilesTableAdapter
+            Return ta.GetProgramByID(ProgramID)(0)
+        End Using
+    End Function
+
+    Private Shared Function FavoriteIDs() As Integer()
+        Using ta As New ProgramFilesTableAdapter
+            Dim table As New MyPrograms.ProgramFilesDataTable
+            ta.FillByFavorite(table)
+            Return table.Select(Function(r) r.ProgramID).ToArray
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub Start_FirstCopiesAndUnpacksTheZipThenStartsTheProgram()
+        Assert.True(Setup.IsUpdateExists(12))
+        Assert.True(Setup.ProgActivate(Nothing, 12, True))
+        Dim folder As String = Path.Combine(Data.Folder, "Programs", "0012_Склад")
+        Assert.True(TestData.WaitForFile(Path.Combine(folder, "starts.txt")))
+        Assert.Contains("Склад.txt", File.ReadAllText(Path.Combine(folder, "starts.txt")))
+        Assert.False(Setup.IsUpdateExists(12))
+        Assert.Equal(folder, App.GetFolderWithID(Program(12)))
+    End Sub
+
+    <Fact>
+    Public Sub Update_ANewerZipInTheFolderChosenByIPIsInstalled()
+        Dim local As String = Path.Combine(Data.Folder, "Programs", "0013_Блокнот.zip")
+        Directory.CreateDirectory(Path.GetDirectoryName(local))
+        File.Copy(Path.Combine(Data.Folder, "Distrib", "0013_Блокнот.zip"), local)
+        File.SetLastWriteTime(local, New Date(2020, 1, 1))
+        Assert.True(Setup.IsUpdateExists(13))
+        Assert.True(Setup.ProgActivate(Program(13), 13, False))
+        Assert.False(Setup.IsUpdateExists(13))
+        Assert.True(File.Exists(Path.Combine(Data.Folder, "Programs", "0013_Блокнот", "program.exe")))
+    End Sub
+
+    <Fact>
+    Public Sub WorkingVersion_ChosenOnTheCardStartsThatVersionsFile()
+        Setup.ProgActivate(Nothing, 12, False)
+        Dim row As MyPrograms.ProgramFilesRow = Program(12)
+        Dim version As String = Path.Combine(App.Folder(App.FolderType.Рабочие_версии, False), App.GetProgramNameWithVersion(row))
+        Assert.Equal("Склад " & IO.File.GetLastWriteTime(Setup.GetZipFileName(row)).ToString("yyyy.MM.dd"), Path.GetFileName(version))
+        My.Computer.FileSystem.CopyDirectory(App.GetFolderWithID(row), version)
+        Dim file As String = App.FindFileByName(row.FileApp, App.GetAllVersion(row).Single)
+        Assert.Equal(Path.Combine(version, "program.exe"), file)
+        App.SelectedProgram(row.ProgramID) = file
+        Using list As New ProgramList
+            list.Program_Start(row)
+        End Using
+        App.SelectedProgram.Clear()
+        Assert.True(TestData.WaitForFile(Path.Combine(version, "starts.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Favourites_SavedToDiskAndPutBack()
+        App.SaveFavorite(2)
+        Using ta As New ProgramFilesTableAdapter
+            ta.FavoriteDeleteProgram(12)
+            ta.FavoriteAddProgram(14)
+        End Using
+        App.RestoreFavorite(2)
+        Assert.Equal({12}, FavoriteIDs)
+    End Sub
+
+    <Fact>
+    Public Sub ChosenVersions_KeptBetweenRunsUnderTheirProgramID()
+        App.SaveSetting(App.CatalogSetting.Выбранные_программы, New Hashtable From {{12, "/x/program.exe"}, {13, "0"}})
+        Dim read As New Hashtable
+        App.ReadSetting(App.CatalogSetting.Выбранные_программы, read)
+        Assert.Equal("/x/program.exe", read(12))
+        Assert.Equal("0", read(13))
+    End Sub
+
+    <Fact>
+    Public Sub Download_OverHttpWithProgress_AndItsFailure()
+        Dim port As Integer
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim body As Byte() = File.ReadAllBytes(Path.Combine(Data.Folder, "Distrib", "0014_Справочник.zip"))
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        listener.Start()
+        Dim server = Threading.Tasks.Task.Run(Sub()
+                                                  Dim context As Net.HttpListenerContext = listener.GetContext()
+                                                  context.Response.ContentLength64 = body.Length
+                                                  context.Response.OutputStream.Write(body, 0, body.Length)
+                                                  context.Response.Close()
+                                              End Sub)
+        Dim target As String = Path.Combine(Data.Folder, "web", "0014.zip")
+        Directory.CreateDirectory(Path.GetDirectoryName(target))
+        Assert.True(Setup.DownloadFile("http://127.0.0.1:" & port & "/0014.zip", target))
+        server.Wait()
+        listener.Stop()
+        Assert.Equal(body, File.ReadAllBytes(target))
+
+        Dim failed As Exception = Nothing
+        Dim downloader As New WebFileDownloader
+        AddHandler downloader.FileDownloadFailed, Sub(ex) failed = ex
+        Assert.False(downloader.DownloadFileWithProgress("http://127.0.0.1:" & port & "/0014.zip", target & "2"))
+        Assert.NotNull(failed)
+    End Sub
+
+    <Fact>
+    Public Sub CatalogUpdate_TheUnpackedSettingsFileKeepsTheUsersFavourites()
+        Dim source As String = Path.Combine(Data.Folder, "catalog")
+        Data.MakeDatabase(Path.Combine(source, "App_Data", "Setting_LeaderSoft_35.mdb"))
+        Dim zip As String = Path.Combine(Data.Folder, "catalog.zip")
+        Call New ICSharpCode.SharpZipLib.Zip.FastZip().CreateZip(zip, source, True, "")
+        Using ta As New ProgramFilesTableAdapter
+            ta.FavoriteDeleteProgram(12)
+            ta.FavoriteAddProgram(14)
+        End Using
+        Using progress As New ZipProgress
+            Assert.True(progress.ExtractArchive(zip, Setup.GetPathApplication("")))
+        End Using
+        Assert.Equal({14}, FavoriteIDs)
+    End Sub
+
+    <Fact>
+    Public Sub FileNames_ResolveFolderProgramFolderVariablesIPFolderAndLastByName()
+        Assert.Equal("/apps/x.exe", Setup.GetFileName("/apps/", ".\x.exe"))
+        Assert.Equal(Application.StartupPath & "\x.exe", Setup.GetFileName("", "~\x.exe"))
+        Environment.SetEnvironmentVariable("CATALOG_TEST", "/v")
+        Assert.Equal("/v/x", Setup.GetFileName("", "%CATALOG_TEST%/x"))
+        Setup.DISTRIB_BY_IP = "/ip/"
+        Assert.Equal("/ip/x.zip", Setup.GetFileName("", "{DISTRIB_BY_IP}x.zip"))
+        File.WriteAllText(Path.Combine(Data.Folder, "a1.txt"), "")
+        File.WriteAllText(Path.Combine(Data.Folder, "a2.txt"), "")
+        Assert.Equal(Path.Combine(Data.Folder, "a2.txt"), Setup.GetFileName("", Path.Combine(Data.Folder, "a*.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Manifest_UpdateWhenTheDistributionIsNewerOrNotYetCopied()
+        Dim distrib As String = Path.Combine(Data.Folder, "Distrib", "0012_Склад.zip")
+        Dim local As String = Path.Combine(Data.Folder, "local.zip")
+        Assert.Equal(0L, Setup.CompareManifest(distrib, distrib.ToUpper))
+        Assert.Equal(-1L, Setup.CompareManifest(distrib & ".none", local))
+        Assert.Equal(1L, Setup.CompareManifest(distrib, local))
+        File.Copy(distrib, local)
+        File.SetLastWriteTime(local, File.GetLastWriteTime(distrib).AddMinutes(1))
+        Assert.Equal(0L, Setup.CompareManifest(distrib, local))
+        File.SetLastWriteTime(local, File.GetLastWriteTime(distrib).AddMinutes(-1))
+        Assert.Equal(1L, Setup.CompareManifest(distrib, local))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Data.Dispose()
+    End Sub
+End Class
