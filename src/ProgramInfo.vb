@@ -28,6 +28,8 @@ Public Class ProgramInfo
     Private Sub ProgramInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
+            ' The designer hides the synchronise button: it is the administrators'.
+            Button_sync.Visible = galdelix.Win.Roles.IsAdmin
 
         Catch ex As Exception
             MsgBox(ex.ToString())
