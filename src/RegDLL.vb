@@ -19,10 +19,10 @@ Public Class RegDLL
                          "Microsoft Access: " & MsOffice.GetAppVersion("Access") & vbCrLf & _
                          "Системная папка: " & System.Environment.SystemDirectory
                 End If
+                RegKey.Close()
             Else
                 LabelTypeOS.Text = "Архитектура процессора не определена"
             End If
-            RegKey.Close()
 
             LabelNotAdmin.Visible = Not galdelix.Win.Roles.IsAdmin
             OK_Button.Enabled = Not LabelNotAdmin.Visible
@@ -122,7 +122,7 @@ Public Class RegDLL
             End If
 
             s1 = Replace(row.FileActiveX, "%SystemDirectory%", System.Environment.SystemDirectory)
-            s2 = Replace(row.FileActiveX, "%SystemDirectory%", System.Environment.SystemDirectory)
+            s2 = IO.Path.Combine(System.Environment.SystemDirectory, "regsvr32.exe")
             ' The silent "/s /u" call unregisters first; with cbRegDLL unchecked, the library is
             ' left unregistered.
             RegDep = Process.Start(s2, "/s /u " & s1)
