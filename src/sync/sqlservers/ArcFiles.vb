@@ -14,7 +14,10 @@ Public Class ArcFiles
         ' Clearing first makes a refill for another ParentArcID replace the rows rather than add
         ' to them.
         Me.Program_ArcFoldersTableAdapter.ClearBeforeFill = True
+        ' Mono's grid keeps its rows in step with a refilled table only while it has no add row.
+        DataGridView1.AllowUserToAddRows = False
         Me.Program_ArcFoldersTableAdapter.Fill(MyPrograms.Program_ArcFolders, ParentArcID)
+        DataGridView1.AllowUserToAddRows = True
     End Sub
 
     Private Sub ArcFiles_Load(sender As Object, e As EventArgs) Handles MyBase.Load
