@@ -104,11 +104,11 @@ Public Class CopyFolder
         ResultColor = Color.Black
         Result.Items.Add(New ListViewItem(ResultText, 1, ResultColor, Color.White, Result.Font))
 
-        ArcIst = Arc1.Text.ToLower
-        ArcPol = Arc2.Text.ToLower
+        ArcIst = Arc1.Text
+        ArcPol = Arc2.Text
 
         ' The paths are compared only as lowercased text.
-        If ArcIst = ArcPol Then
+        If ArcIst.ToLower = ArcPol.ToLower Then
 
             MsgBox("Папки совпадают. Копирование невозможно!", MsgBoxStyle.Critical, "Администратор")
 
@@ -246,9 +246,11 @@ Public Class CopyFolder
         If ListView1 IsNot Nothing Then
 
             Result.Items.Clear()
-            For Each Listviewitem1 In ListView1.Items
-                ' A ListViewItem can belong to only one ListView, so each item is cloned.
-                Result.Items.Add(Listviewitem1.Clone)
+            For Each Listviewitem1 In ListView1.Items.Cast(Of ListViewItem).ToArray
+                ' A ListViewItem can belong to only one ListView, so each item is moved over (Mono
+                ' draws a clone's subitems out of place).
+                ListView1.Items.Remove(Listviewitem1)
+                Result.Items.Add(Listviewitem1)
             Next
 
         End If
