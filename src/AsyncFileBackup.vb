@@ -288,7 +288,7 @@ Public Class AsyncFileBackup
                                     If BackgroundWorker1.CancellationPending Then
                                         newObj.Size = MaxReadBytes
                                         SubStatus = "Stop Process"
-                                        BackgroundWorker1.ReportProgress(100)
+                                        BackgroundWorker1.ReportProgress(100, New Object() {FileID, SubStatus})
                                         ArcWriteLog("Stop Process", FileZip)
                                         Exit Do
                                     End If
@@ -315,14 +315,14 @@ Public Class AsyncFileBackup
 
                         'всё сохранилось
                         SubStatus = "OK"
-                        ' Reporting 100 is what makes ProgressChanged write SubStatus into the
-                        ' entry's row.
-                        BackgroundWorker1.ReportProgress(100)
+                        ' Reporting 100 with the row and SubStatus is what makes ProgressChanged
+                        ' write it into the entry's row.
+                        BackgroundWorker1.ReportProgress(100, New Object() {FileID, SubStatus})
                         ArcWriteLog("OK", FileZip)
 
                     Else
                         SubStatus = "Отмена"
-                        BackgroundWorker1.ReportProgress(100)
+                        BackgroundWorker1.ReportProgress(100, New Object() {FileID, SubStatus})
                         ArcWriteLog("Сanceled", FileZip)
                     End If
                 End If
@@ -349,11 +349,12 @@ Public Class AsyncFileBackup
                 lblCaption.Text = String.Format("Файл {0}, прочитано килобайт {1} из {2}", fi.Name, MaxReadBytes / 1024, fi.Length / 1024)
                 Me.Text = String.Format("Архивация {0}", Path.GetFileName(FileZip))
             End If
-            ' The count check keeps FileID from indexing past the last row.
-            If e.ProgressPercentage = 100 AndAlso Result.Items.Count <> FileID Then
-                Result.Items(FileID).SubItems(3).Text = SubStatus
-                If SubStatus = "OK" Then
-                    Result.Items(FileID).ForeColor = Color.Green
+            ' The row and status come with the report: by the time it is shown, the worker may be on
+            ' the next entry.
+            If e.ProgressPercentage = 100 AndAlso e.UserState IsNot Nothing Then
+                Result.Items(e.UserState(0)).SubItems(3).Text = e.UserState(1)
+                If e.UserState(1) = "OK" Then
+                    Result.Items(e.UserState(0)).ForeColor = Color.Green
                 End If
             End If
         Catch ex As Exception
