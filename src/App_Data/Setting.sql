@@ -79,7 +79,7 @@ INSERT INTO [Program Parameters] (Parameter, ParameterValue) VALUES
     ('App.ShortcutName', 'Каталог программ'),
     ('Servers', 'WORKGROUP\fileserver');
 
-INSERT INTO [Program Parameters] VALUES ('FolderAccess', @AppDir || 'Access', '', 'Склад.mdb', '', 'Admin');
+INSERT INTO [Program Parameters] VALUES ('FolderAccess', @AppDir || 'Access', '', 'Склад.mdb', 'System.mdw', 'Admin');
 
 INSERT INTO ProgramMainArcs VALUES (2, @AppDir || 'Archive/Main');
 
