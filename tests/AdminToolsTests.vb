@@ -1,0 +1,187 @@
+Imports System.IO
+Imports System.Reflection
+Imports Microsoft.Win32
+Imports ICSharpCode.SharpZipLib.Zip
+
+''' <summary>
+''' The Администратор menu's tools through their forms, on the test's settings database, whose
+''' folders (Archive, Access, Backup) lie in the test's temporary folder.
+''' </summary>
+<Collection("Program")>
+Public Class AdminToolsTests
+    Implements IDisposable
+
+    Private ReadOnly Data As New TestData
+
+    ''' <summary>
+    ''' A folder of the test's @AppDir with files, holding their names, dated as given
+    ''' ("name|yyyy-MM-dd").
+    ''' </summary>
+    Private Function Folder(ByVal Name As String, ByVal ParamArray Files() As String) As String
+        Dim dir As String = Path.Combine(Data.Folder, Name)
+        Directory.CreateDirectory(dir)
+        For Each file As String In Files
+            Dim part() As String = file.Split("|"c)
+            IO.File.WriteAllText(Path.Combine(dir, part(0)), part(0))
+            IO.File.SetLastWriteTime(Path.Combine(dir, part(0)), Date.Parse(part(1)))
+        Next
+        Return dir
+    End Function
+
+    ''' <summary>Count archives for Folder, named for the day Days ago, one an hour from midnight.</summary>
+    Private Shared Function Day(ByVal Days As Integer, ByVal Count As Integer) As String()
+        Return Enumerable.Range(0, Count).Select(Function(h) Format(Now.AddDays(-Days), "yyyy-MM-dd ") & Format(h, "00") & "_00.zip|2020-01-01").ToArray
+    End Function
+
+    ''' <summary>
+    ''' Runs Action, answering each message box it shows with OK; gives their texts (Mono's message
+    ''' box keeps its text in msgbox_text).
+    ''' </summary>
+    Private Shared Function Answering(ByVal Action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Using timer As New Timer With {.Interval = 50, .Enabled = True}
+            AddHandler timer.Tick, Sub()
+                                       For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToArray
+                                           texts.Add(box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+                                           box.DialogResult = DialogResult.OK
+                                       Next
+                                   End Sub
+            Action()
+        End Using
+        Return texts
+    End Function
+
+    <Fact>
+    Public Sub Backup_ZipsTheFileWithThePasswordAndPrunesOldArchives()
+        Dim arc As String = Folder("Archive/Main", Day(35, 3).Concat({"left.tmp|2020-01-01"}).ToArray)
+        Dim backup As New AsyncFileBackup
+        Dim rows As ListView = backup.Controls.Find("Result", True)(0)
+        backup.Run(True)
+        Dim until As Date = Now.AddSeconds(30)
+        Do Until backup.IsDisposed OrElse Now > until
+            Application.DoEvents()
+        Loop
+        Assert.Equal("OK", rows.Items(0).SubItems(3).Text)
+        Dim zip As String = Path.Combine(arc, Format(File.GetLastWriteTime(Data.Database), "yyyy-MM-dd HH_mm") & ".zip")
+        Assert.Equal({Path.GetFileName(zip), "backup_log.txt"}, Directory.GetFiles(arc).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        Using z As New ZipFile(zip)
+            z.Password = "backup"
+            Assert.True(z(0).IsCrypted)
+            Dim entry As New MemoryStream
+            z.GetInputStream(0).CopyTo(entry)
+            Assert.Equal(z(0).Size, entry.Length)
+        End Using
+        Assert.Contains("Status=OK", File.ReadAllText(Path.Combine(arc, "backup_log.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Pruning_KeepsTheLastMinFilesOfADay_AndLooksNoFurtherThanMaxDaysPlus10()
+        ' The form's own settings: MaxDays 10, MinFiles1 5 (today), MinFiles2 2; a day is pruned
+        ' from 3 archives.
+        Dim arc As String = Folder("Archive/Main", Day(0, 6).Concat(Day(4, 5)).Concat(Day(2, 2)).Concat(Day(10, 3)).Concat(Day(20, 3)).Concat(Day(21, 3)).ToArray)
+        Using backup As New AsyncFileBackup
+            backup.TypeArcFiles()
+            backup.ArcClearFiles()
+        End Using
+        Dim kept = Directory.GetFiles(arc, "*.zip").Select(Function(f) Path.GetFileName(f).Substring(0, 13))
+        Dim expected = Day(0, 6).Skip(1).Concat(Day(4, 5).Skip(3)).Concat(Day(2, 2)).Concat(Day(21, 3)).Select(Function(f) f.Substring(0, 13))
+        Assert.Equal(expected.OrderBy(Function(f) f), kept.OrderBy(Function(f) f))
+    End Sub
+
+    <Fact>
+    Public Sub CopyFolder_CopiesNewAndChangedFilesKeepingTheirTimes()
+        Dim main As String = Folder("Archive/Main", "a.zip|2020-01-01", "b.zip|2020-01-02")
+        Dim copy As String = Folder("Archive/Copy1", "b.zip|2019-05-05")
+        Using frm As New CopyFolder
+            frm.Arc1.Text = main
+            frm.Arc2.Text = copy
+            Assert.Equal(2L, frm.StartCopy())
+        End Using
+        For Each name As String In {"a.zip", "b.zip"}
+            Assert.Equal(File.GetLastWriteTime(Path.Combine(main, name)), File.GetLastWriteTime(Path.Combine(copy, name)))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub EqualWriteTimes_AreNeitherCountedNorCopied()
+        Dim main As String = Folder("Archive/Main", "a.zip|2020-01-01")
+        Dim copy As String = Folder("Archive/Copy1", "a.zip|2020-01-01")
+        File.AppendAllText(Path.Combine(main, "a.zip"), " changed")
+        File.SetLastWriteTime(Path.Combine(main, "a.zip"), #1/1/2020#)
+        Assert.Equal(0L, AsyncArcInfo.Main(main, copy))
+        Using frm As New CopyFolder
+            frm.Arc1.Text = main
+            frm.Arc2.Text = copy
+            Assert.Equal(0L, frm.StartCopy())
+        End Using
+        Assert.Equal("a.zip", File.ReadAllText(Path.Combine(copy, "a.zip")))
+    End Sub
+
+    <Fact>
+    Public Sub CopyArcs_CopyAllAndStat_WriteEachEnabledCopysStatus()
+        Folder("Archive/Main", "a.zip|2020-01-01", "b.zip|2020-01-02")
+        Folder("Archive/Copy1", "a.zip|2020-01-01")
+        Using frm As New CopyArcs
+            frm.Show()
+            Answering(Sub() frm.ArcFiles3.Arcs_Copy(True))
+            Assert.Equal("1 файлов скопировано", frm.ArcFiles3.DataGridView1.Rows(1).Cells(3).Value)
+            Assert.Equal("1 файлов скопировано", Data.Query("SELECT StatusArc FROM [Program ArcFolders] WHERE FolderArc LIKE '%Copy1'"))
+            File.SetLastWriteTime(Path.Combine(Data.Folder, "Archive/Main/a.zip"), #1/1/2021#)
+            Answering(Sub() frm.ArcFiles3.Arcs_Info())
+        End Using
+        Assert.Equal("1 файлам требуется обновление", Data.Query("SELECT StatusArc FROM [Program ArcFolders] WHERE FolderArc LIKE '%Copy1'"))
+        Assert.Equal(2L, Data.Query("SELECT COUNT(*) FROM [Program ArcFolders] WHERE StatusArc = '' AND DataArc IS NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub ShareFiles_AccessTab_AppliesTheFolderDefaults_AndCompacts()
+        Dim access As String = Folder("Access", "Склад.mdb|2020-01-01", "Учёт.accdb|2020-01-01", "System.mdw|2020-01-01")
+        Data.Query("UPDATE [Program Parameters] SET DefaultPWD = 'pwd' WHERE Parameter = 'FolderAccess'")
+        Using frm As New ShareFiles
+            Assert.NotEmpty(Answering(Sub() frm.Show()))
+            frm.TabControl1.SelectedIndex = 1
+            Assert.Equal({"Склад.mdb", "Учёт.accdb", "System.mdw"}, frm.FileMDB.Items.Cast(Of String).Select(Function(f) Path.GetFileName(f)))
+            Assert.Equal({Path.Combine(access, "Склад.mdb"), Path.Combine(access, "System.mdw"), "Admin", "pwd"}, {frm.FileMDB.Text, frm.FileMDW.Text, frm.UserName.Text, frm.PasswordMDW.Text})
+            Assert.Equal(String.Format("{0:dd.MM.yyyy HH:mm:ss}", #1/1/2020#), frm.lblDateUpdated.Text)
+            Dim texts As List(Of String) = Answering(Sub() frm.ButCompact.PerformClick())
+            Assert.StartsWith("База данных: " & Path.Combine(access, "Склад.mdb") & " сжата на", texts.Single)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RegDLL_SavesTheClassesRootKeyOnce_AndReRegistersTheLibraryWithRegsvr32()
+        ' Mono reads MONO_REGISTRY_PATH when a domain first uses the registry (this one already has),
+        ' so the form runs in a new domain.
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(Data.Folder, "registry"))
+        Dim home As String = Environment.GetEnvironmentVariable("HOME")
+        Environment.SetEnvironmentVariable("HOME", Data.Folder)
+        Dim domain As AppDomain = AppDomain.CreateDomain("registry", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            domain.SetData("Database", Data.Database)
+            domain.DoCallBack(AddressOf ReRegisterTwice)
+        Finally
+            AppDomain.Unload(domain)
+            Environment.SetEnvironmentVariable("HOME", home)
+        End Try
+        Assert.Equal({"unregister mscomctl.ocx", "register mscomctl.ocx", "unregister mscomctl.ocx", "register mscomctl.ocx"}, File.ReadAllLines(Path.Combine(Data.Folder, "regsvr32.log")))
+    End Sub
+
+    Private Shared Sub ReRegisterTwice()
+        My.Settings.DatabaseName = AppDomain.CurrentDomain.GetData("Database")
+        galdelix.Win.Roles.IsAdmin = True
+        Using frm As New RegDLL
+            frm.Show()
+            frm.TabControl1.SelectedIndex = 1
+            For Each clsid As String In {"{first}", "{second}"}
+                Registry.ClassesRoot.CreateSubKey("MSComctlLib.ListViewCtrl\CLSID").SetValue("", clsid)
+                Assert.Equal({"Команда настройки библиотек выполнена!"}, Answering(Sub() frm.OK_Button.PerformClick()))
+                Assert.Null(Registry.ClassesRoot.OpenSubKey("MSComctlLib.ListViewCtrl"))
+            Next
+        End Using
+        Assert.Equal("{first}", Registry.ClassesRoot.OpenSubKey("MSComctlLib.ListViewCtrl_OLD\CLSID").GetValue(""))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Data.Dispose()
+    End Sub
+End Class
