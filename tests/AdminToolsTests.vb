@@ -54,6 +54,7 @@ Public Class AdminToolsTests
     <Fact>
     Public Sub Backup_ZipsTheFileWithThePasswordAndPrunesOldArchives()
         Dim arc As String = Folder("Archive/Main", Day(35, 3).Concat({"left.tmp|2020-01-01"}).ToArray)
+        Data.Query("UPDATE [Program ArcFiles] SET FileName = ?", Data.Database)
         Dim backup As New AsyncFileBackup
         Dim rows As ListView = backup.Controls.Find("Result", True)(0)
         backup.Run(True)
