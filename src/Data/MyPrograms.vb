@@ -324,36 +324,13 @@ Public Class MyPrograms
         End Sub
     End Class
 
+    ''' <summary>A menu entry is a top program group.</summary>
     Public Class MenuRow
-        Inherits DataRow
+        Inherits ProgramGroupsRow
 
         Friend Sub New(ByVal builder As DataRowBuilder)
             MyBase.New(builder)
         End Sub
-
-        Public ReadOnly Property GroupID As Integer
-            Get
-                Return Me("GroupID")
-            End Get
-        End Property
-
-        Public ReadOnly Property GroupName As String
-            Get
-                Return Me("GroupName")
-            End Get
-        End Property
-
-        Public ReadOnly Property RoleGroups As String
-            Get
-                Return Me("RoleGroups")
-            End Get
-        End Property
-
-        Public ReadOnly Property RoleComputers As String
-            Get
-                Return Me("RoleComputers")
-            End Get
-        End Property
     End Class
 
     Public Class ProgramMainArcsDataTable

@@ -72,26 +72,23 @@ Public MustInherit Class SqliteTableAdapter
         End Using
     End Function
 
-    Protected Function Execute(ByVal Sql As String, ByVal ParamArray Values() As Object) As Integer
+    Private Function Run(ByVal Sql As String, ByVal Values() As Object, ByVal Action As Func(Of SqliteCommand, Object)) As Object
         Using cmd As SqliteCommand = NewCommand(Sql, Values)
             Connection.Open()
             Try
-                Return cmd.ExecuteNonQuery()
+                Return Action(cmd)
             Finally
                 Connection.Close()
             End Try
         End Using
     End Function
 
+    Protected Function Execute(ByVal Sql As String, ByVal ParamArray Values() As Object) As Integer
+        Return Run(Sql, Values, Function(cmd) cmd.ExecuteNonQuery())
+    End Function
+
     Protected Function Scalar(ByVal Sql As String, ByVal ParamArray Values() As Object) As Object
-        Using cmd As SqliteCommand = NewCommand(Sql, Values)
-            Connection.Open()
-            Try
-                Return cmd.ExecuteScalar()
-            Finally
-                Connection.Close()
-            End Try
-        End Using
+        Return Run(Sql, Values, Function(cmd) cmd.ExecuteScalar())
     End Function
 
     ''' <summary>Writes an edited, added or deleted row back to the table it was read from.</summary>
