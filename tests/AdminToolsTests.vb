@@ -149,22 +149,51 @@ Public Class AdminToolsTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub RegDLL_SavesTheClassesRootKeyOnce_AndReRegistersTheLibraryWithRegsvr32()
-        ' Mono reads MONO_REGISTRY_PATH when a domain first uses the registry (this one already has),
-        ' so the form runs in a new domain.
+    ''' <summary>
+    ''' Runs Callback in a new domain whose registry and home are in the test's folder: Mono reads
+    ''' MONO_REGISTRY_PATH when a domain first uses the registry (this one already has).
+    ''' </summary>
+    Private Sub InRegistryDomain(ByVal Callback As CrossAppDomainDelegate)
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(Data.Folder, "registry"))
         Dim home As String = Environment.GetEnvironmentVariable("HOME")
         Environment.SetEnvironmentVariable("HOME", Data.Folder)
         Dim domain As AppDomain = AppDomain.CreateDomain("registry", Nothing, AppDomain.CurrentDomain.SetupInformation)
         Try
             domain.SetData("Database", Data.Database)
-            domain.DoCallBack(AddressOf ReRegisterTwice)
+            domain.SetData("Folder", Data.Folder)
+            domain.DoCallBack(Callback)
         Finally
             AppDomain.Unload(domain)
             Environment.SetEnvironmentVariable("HOME", home)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub RegDLL_SavesTheClassesRootKeyOnce_AndReRegistersTheLibraryWithRegsvr32()
+        InRegistryDomain(AddressOf ReRegisterTwice)
         Assert.Equal({"unregister mscomctl.ocx", "register mscomctl.ocx", "unregister mscomctl.ocx", "register mscomctl.ocx"}, File.ReadAllLines(Path.Combine(Data.Folder, "regsvr32.log")))
+    End Sub
+
+    <Fact>
+    Public Sub RegDLL_MacrosSettingGoesUnderTheInstalledAccessVersion()
+        InRegistryDomain(AddressOf SetMacros)
+    End Sub
+
+    Private Shared Sub SetMacros()
+        My.Settings.DatabaseName = AppDomain.CurrentDomain.GetData("Database")
+        ' Access is registered as a program whose file (a copy of App.exe) has version 1.0.0.0.
+        Dim exe As String = Path.Combine(AppDomain.CurrentDomain.GetData("Folder"), "MSACCESS.EXE")
+        Directory.CreateDirectory(Path.GetDirectoryName(exe))
+        File.Copy(Setup.File_Exe, exe)
+        Registry.LocalMachine.CreateSubKey("Software\Classes\Access.Application\CLSID").SetValue("", "{access}")
+        Registry.LocalMachine.CreateSubKey("Software\Classes\CLSID\{access}\LocalServer32").SetValue("", exe & " /automation")
+        Assert.Equal("1.0.0.0", MsOffice.GetAppVersion("Access"))
+        Using frm As New RegDLL
+            frm.Show()
+            frm.cbMacrosOK.Checked = True
+            Assert.Equal({"Команда настройки макросов выполнена!"}, Answering(Sub() frm.OK_Button.PerformClick()))
+        End Using
+        Assert.Equal(1, Registry.CurrentUser.OpenSubKey("Software\Microsoft\Office\1.0\Access\Security").GetValue("VBAWarnings"))
     End Sub
 
     Private Shared Sub ReRegisterTwice()
