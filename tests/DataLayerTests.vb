@@ -7,22 +7,16 @@ Public Class DataLayerTests
 
     Private ReadOnly Data As New TestData
 
-    Private Shared Function FavoriteIDs(ByVal ta As ProgramFilesTableAdapter) As Integer()
-        Dim table As New MyPrograms.ProgramFilesDataTable
-        ta.FillByFavorite(table)
-        Return table.Select(Function(r) r.ProgramID).ToArray
-    End Function
-
     <Fact>
     Public Sub Favourites_AddPutsTheNewOneFirst_DeleteTakesItOut()
         Using ta As New ProgramFilesTableAdapter
-            Assert.Equal({12}, FavoriteIDs(ta))
+            Assert.Equal({12}, TestData.FavoriteIDs(ta))
             ta.FavoriteUpdateALL()
             ta.FavoriteAddProgram(13)
-            Assert.Equal({13, 12}, FavoriteIDs(ta))
+            Assert.Equal({13, 12}, TestData.FavoriteIDs(ta))
             Assert.Equal(2L, Data.Query("SELECT FavoritePos FROM ProgramFiles WHERE ProgramID = 12"))
             ta.FavoriteDeleteProgram(13)
-            Assert.Equal({12}, FavoriteIDs(ta))
+            Assert.Equal({12}, TestData.FavoriteIDs(ta))
             Assert.Equal(1L, Data.Query("SELECT GroupID FROM ProgramGroups WHERE GroupID = " & ta.GetFavoriteID))
         End Using
     End Sub
@@ -93,7 +87,7 @@ Public Class DataLayerTests
         Config.UpdateFavorite(newFile, Data.Database, {"2"})
         Using ta As New ProgramFilesTableAdapter
             ta.Connection.ConnectionString = Config.GetConnectionString(newFile)
-            Assert.Equal({2, 13}, FavoriteIDs(ta))
+            Assert.Equal({2, 13}, TestData.FavoriteIDs(ta))
         End Using
     End Sub
 

@@ -23,14 +23,6 @@ Public Class ProgramJobsTests
         End Using
     End Function
 
-    Private Shared Function FavoriteIDs() As Integer()
-        Using ta As New ProgramFilesTableAdapter
-            Dim table As New MyPrograms.ProgramFilesDataTable
-            ta.FillByFavorite(table)
-            Return table.Select(Function(r) r.ProgramID).ToArray
-        End Using
-    End Function
-
     <Fact>
     Public Sub Start_FirstCopiesAndUnpacksTheZipThenStartsTheProgram()
         Assert.True(Setup.IsUpdateExists(12))
@@ -79,7 +71,7 @@ Public Class ProgramJobsTests
             ta.FavoriteAddProgram(14)
         End Using
         App.RestoreFavorite(2)
-        Assert.Equal({12}, FavoriteIDs)
+        Assert.Equal({12}, TestData.FavoriteIDs)
     End Sub
 
     <Fact>
@@ -135,7 +127,7 @@ Public Class ProgramJobsTests
         Using progress As New ZipProgress
             Assert.True(progress.ExtractArchive(zip, Setup.GetPathApplication("")))
         End Using
-        Assert.Equal({14}, FavoriteIDs)
+        Assert.Equal({14}, TestData.FavoriteIDs)
     End Sub
 
     <Fact>

@@ -56,6 +56,15 @@ Public Class TestData
         End Using
     End Function
 
+    ''' <summary>The favourites in their order, through the adapter given (by default, of the settings file).</summary>
+    Public Shared Function FavoriteIDs(Optional ByVal ta As MyProgramsTableAdapters.ProgramFilesTableAdapter = Nothing) As Integer()
+        Dim table As New MyPrograms.ProgramFilesDataTable
+        Using own As New MyProgramsTableAdapters.ProgramFilesTableAdapter
+            Call If(ta, own).FillByFavorite(table)
+        End Using
+        Return table.Select(Function(r) r.ProgramID).ToArray
+    End Function
+
     ''' <summary>The sample distribution that the program's build made, copied into Distrib.</summary>
     Public Sub CopyDistribution()
         Dim built As String = Path.Combine(SourceFolder, "bin", "Debug", "net48", "Distrib")

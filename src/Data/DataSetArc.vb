@@ -13,7 +13,7 @@ Public Class DataSetArc
     End Class
 
     Public Class Program_ArcFilesRow
-        Inherits DataRow
+        Inherits RoleRow
 
         Friend Sub New(ByVal builder As DataRowBuilder)
             MyBase.New(builder)
@@ -28,18 +28,6 @@ Public Class DataSetArc
         Public ReadOnly Property FolderArc As String
             Get
                 Return Me("FolderArc")
-            End Get
-        End Property
-
-        Public ReadOnly Property RoleGroups As String
-            Get
-                Return Me("RoleGroups")
-            End Get
-        End Property
-
-        Public ReadOnly Property RoleComputers As String
-            Get
-                Return Me("RoleComputers")
             End Get
         End Property
     End Class

@@ -32,7 +32,7 @@ Public Class MyPrograms
     End Class
 
     Public Class ProgramFilesRow
-        Inherits DataRow
+        Inherits RoleRow
 
         Friend Sub New(ByVal builder As DataRowBuilder)
             MyBase.New(builder)
@@ -131,18 +131,6 @@ Public Class MyPrograms
         Public ReadOnly Property FileZip As String
             Get
                 Return Me("FileZip")
-            End Get
-        End Property
-
-        Public ReadOnly Property RoleGroups As String
-            Get
-                Return Me("RoleGroups")
-            End Get
-        End Property
-
-        Public ReadOnly Property RoleComputers As String
-            Get
-                Return Me("RoleComputers")
             End Get
         End Property
 
@@ -245,7 +233,7 @@ Public Class MyPrograms
     End Class
 
     Public Class ProgramGroupsRow
-        Inherits DataRow
+        Inherits RoleRow
 
         Friend Sub New(ByVal builder As DataRowBuilder)
             MyBase.New(builder)
@@ -278,18 +266,6 @@ Public Class MyPrograms
         Public ReadOnly Property GroupImage As String
             Get
                 Return Me("GroupImage")
-            End Get
-        End Property
-
-        Public ReadOnly Property RoleGroups As String
-            Get
-                Return Me("RoleGroups")
-            End Get
-        End Property
-
-        Public ReadOnly Property RoleComputers As String
-            Get
-                Return Me("RoleComputers")
             End Get
         End Property
     End Class

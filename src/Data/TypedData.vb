@@ -39,6 +39,29 @@ Public MustInherit Class TypedTable(Of TRow As DataRow)
 End Class
 
 ''' <summary>
+''' A row with the role lists that Roles.VerifyRole checks (groups and computers, ";"-separated).
+''' </summary>
+Public MustInherit Class RoleRow
+    Inherits DataRow
+
+    Protected Sub New(ByVal builder As DataRowBuilder)
+        MyBase.New(builder)
+    End Sub
+
+    Public ReadOnly Property RoleGroups As String
+        Get
+            Return Me("RoleGroups")
+        End Get
+    End Property
+
+    Public ReadOnly Property RoleComputers As String
+        Get
+            Return Me("RoleComputers")
+        End Get
+    End Property
+End Class
+
+''' <summary>
 ''' Base of the table adapters. The settings database is an SQLite file here: the Jet-style
 ''' connection string of My.Settings names it by its Data Source, and the other keys are ignored.
 ''' Values reach the SQL only as parameters ("?" in their order).
