@@ -181,7 +181,7 @@ Public Class CatalogMenu
 #End Region
 #Region "Кликнули по логотипу"
     Private Sub LogoCatalog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogoCatalog.Click
-        System.Diagnostics.Process.Start("http://www.zalrovel.example")
+        System.Diagnostics.Process.Start("explorer.exe", "http://www.zalrovel.example")
     End Sub
 #End Region
     Private Sub ComboBox_Setting_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_Setting.SelectedIndexChanged

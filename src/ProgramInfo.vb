@@ -197,7 +197,7 @@ Public Class ProgramInfo
 
     Private Sub ButLoadMsAccess_Click(sender As Object, e As EventArgs) Handles ButLoadMsAccess.Click
         Dim link As String = "http://www.microsoft.com/ru-ru/download/details.aspx?id=10910"
-        Process.Start(link)
+        Process.Start("explorer.exe", link)
     End Sub
 
 End Class

@@ -386,9 +386,10 @@ Public Class ProgramList
     Private Sub GoToLink(ByVal weblink As String, ByVal ProgID As Integer)
         Dim nProcess As New Process
         ' "{ADId}" is replaced without regard to case, so ".../buy?id={adid}" with 12 becomes
-        ' ".../buy?id=12". The link is opened through the shell, so a URL opens in the default
+        ' ".../buy?id=12". The link is opened through explorer.exe, so a URL opens in the default
         ' browser.
-        nProcess.StartInfo.FileName = Replace(weblink, "{ADId}", ProgID, , , vbTextCompare)
+        nProcess.StartInfo.FileName = "explorer.exe"
+        nProcess.StartInfo.Arguments = Replace(weblink, "{ADId}", ProgID, , , vbTextCompare)
         nProcess.Start()
     End Sub
 

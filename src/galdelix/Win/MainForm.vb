@@ -364,7 +364,7 @@ Partial Public Class MainForm
     Private Sub MenuMainFolder_Click(sender As System.Object, e As System.EventArgs) Handles MenuMainFolder.Click
         '//Откроем папку приложения
         Try
-            Process.Start(My.Application.Info.DirectoryPath)
+            Process.Start("explorer.exe", My.Application.Info.DirectoryPath)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Администратор")
         End Try
@@ -373,7 +373,7 @@ Partial Public Class MainForm
     Private Sub MenuFolderZIP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFolderZIP.Click
         Dim NewFilesDir As String = "\\company\Database$\DISTRIB\Applications"
         If IO.Directory.Exists(NewFilesDir) Then
-            Process.Start(NewFilesDir)
+            Process.Start("explorer.exe", NewFilesDir)
         Else
             MsgBox("Нет дистрибутивов на этом компьютере!", MsgBoxStyle.Exclamation, "Администратор")
         End If

@@ -218,7 +218,7 @@ Public NotInheritable Class formSetup
     End Function
 
     Private Sub LabelSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelSite.Click
-        Process.Start(LabelSite.Text)
+        Process.Start("explorer.exe", LabelSite.Text)
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
@@ -282,7 +282,7 @@ Public NotInheritable Class formSetup
     End Sub
 
     Private Sub FolderOUT_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FolderOUT.DoubleClick
-        Process.Start(FolderOUT.Text)
+        Process.Start("explorer.exe", FolderOUT.Text)
     End Sub
 
     Private Sub ButSelectFolder_Click(sender As Object, e As EventArgs) Handles ButSelectFolder.Click
