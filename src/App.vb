@@ -35,13 +35,13 @@ Public Class App
         File.WriteAllLines(SettingFile(Setting), (From entry As DictionaryEntry In Values Select CStr(entry.Key & "=" & entry.Value)).ToArray)
     End Sub
 
-    ''' <summary>Fills the table from the saved lines; numeric keys are read back as numbers.</summary>
+    ''' <summary>Adds the saved lines to the table; a choice already in it is kept. Numeric keys are read back as numbers.</summary>
     Public Shared Sub ReadSetting(ByVal Setting As CatalogSetting, ByVal Values As Hashtable)
         If Not File.Exists(SettingFile(Setting)) Then Exit Sub
-        Values.Clear()
         For Each line As String In File.ReadAllLines(SettingFile(Setting))
             Dim part() As String = line.Split({"="c}, 2)
-            If part.Length = 2 Then Values(If(IsNumeric(part(0)), CInt(part(0)), part(0))) = part(1)
+            Dim key As Object = If(IsNumeric(part(0)), CInt(part(0)), part(0))
+            If part.Length = 2 AndAlso Not Values.Contains(key) Then Values(key) = part(1)
         Next
     End Sub
 

@@ -91,6 +91,18 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Roles_AGroupEntryPassesForTheUsersGroupOnly_AnExclusionDenies()
+        Dim info As New ProcessStartInfo("id", "-gn") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim group As String
+        Using p As Process = Process.Start(info)
+            group = p.StandardOutput.ReadToEnd.Trim
+        End Using
+        Assert.True(galdelix.Win.Roles.VerifyRole("no-such-group;" & group, ""))
+        Assert.False(galdelix.Win.Roles.VerifyRole("no-such-group", ""))
+        Assert.False(galdelix.Win.Roles.VerifyRole("*;<>" & group, ""))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Data.Dispose()
     End Sub

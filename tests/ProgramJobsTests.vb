@@ -84,6 +84,24 @@ Public Class ProgramJobsTests
     End Sub
 
     <Fact>
+    Public Sub ChosenVersion_StaysChosenWhenAnotherCardIsLoaded()
+        Setup.ProgActivate(Nothing, 12, False)
+        Dim version As String = Path.Combine(App.Folder(App.FolderType.Рабочие_версии, False), "Склад 2026.01.01")
+        My.Computer.FileSystem.CopyDirectory(App.GetFolderWithID(Program(12)), version)
+        App.SaveSetting(App.CatalogSetting.Выбранные_программы, New Hashtable From {{12, "0"}})
+        Using list As New ProgramList
+            galdelix.Win.Programs.CreateListProgram(list.ListViewMenu, New ImageList, 10)
+            Dim rows = list.ListViewMenu.Items.Cast(Of ListViewItem).Select(Function(item) CType(item.Tag, MyPrograms.ProgramFilesRow)).ToDictionary(Function(row) row.ProgramID)
+            list.SetProgramCaption(rows(12))
+            App.SelectedProgram(12) = Path.Combine(version, "program.exe")
+            list.SetProgramCaption(rows(13))
+            list.Program_Start(rows(12))
+        End Using
+        App.SelectedProgram.Clear()
+        Assert.True(TestData.WaitForFile(Path.Combine(version, "starts.txt")))
+    End Sub
+
+    <Fact>
     Public Sub Download_OverHttpWithProgress_AndItsFailure()
         Dim port As Integer
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)

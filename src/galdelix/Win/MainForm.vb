@@ -420,8 +420,8 @@ Partial Public Class MainForm
 
             ' WinRAR switches: X extracts with folder paths, -y answers yes to overwrite prompts,
             ' -inull suppresses messages. WaitForExit keeps the new exe from starting before
-            ' extraction ends.
-            Dim myprocess As Process = System.Diagnostics.Process.Start("winrar.exe", String.Format("X -y -inull ""{0}"" *.* ""{1}""", fileDestination, path))
+            ' extraction ends. The folder's closing "\" is doubled so that it does not escape the quote.
+            Dim myprocess As Process = System.Diagnostics.Process.Start("winrar.exe", String.Format("X -y -inull ""{0}"" *.* ""{1}\""", fileDestination, path))
             myprocess.WaitForExit()
 
             ' The exe to restart is chosen by Setup.GetLastFile in the folder of Setup.File_Exe.

@@ -134,18 +134,8 @@ Public Class Roles
         If sGroup = "" Then Return True
 
         Try
-            Dim user As Security.Principal.WindowsIdentity
-            Dim groups As IdentityReferenceCollection
-            ' Group names are read once and cached for the life of the process. Entries must match
-            ' the "DOMAIN\Group" form that NTAccount produces.
-            If Roles.groups.Count = 0 Then
-                user = WindowsIdentity.GetCurrent()
-                groups = user.Groups
-                For Each objSID As IdentityReference In groups
-                    Roles.groups.Add(objSID.Translate(GetType(Security.Principal.NTAccount)).ToString())
-                Next
-            End If
-            Return Roles.groups.Contains(sGroup)
+            ' The user's principal answers, as in the check on administrators.
+            Return New WindowsPrincipal(WindowsIdentity.GetCurrent()).IsInRole(sGroup)
 
         Catch ex As Exception
             MyLog.AddLog(ex, "Roles.IsGroup")
