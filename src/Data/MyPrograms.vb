@@ -329,7 +329,7 @@ Public Class MyPrograms
         Inherits TypedTable(Of Program_ArcFoldersRow)
 
         Public Sub New()
-            MyBase.New("Program ArcFolders", "ArcID:Int32", "ParentArcID:Int32", "IsOn:Boolean", "FolderArc:String", "DescriptionArc:String", "StatusArc:String", "DataArc:DateTime")
+            MyBase.New("Program ArcFolders", "ArcID:Int32", "ParentArcID:Int32", "IsOn:Boolean:True", "FolderArc:String:", "DescriptionArc:String:", "StatusArc:String:", "DataArc:DateTime")
         End Sub
     End Class
 
@@ -494,6 +494,8 @@ Namespace MyProgramsTableAdapters
         End Sub
 
         Public Function Fill(ByVal dataTable As MyPrograms.Program_ArcFoldersDataTable, ByVal ParentArcID As Integer) As Integer
+            ' A row added to the table belongs to the main archive it was filled for.
+            dataTable.Columns("ParentArcID").DefaultValue = ParentArcID
             Return FillTable(dataTable, "SELECT * FROM [Program ArcFolders] WHERE ParentArcID = ? ORDER BY ArcID", ParentArcID)
         End Function
 

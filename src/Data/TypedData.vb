@@ -3,7 +3,8 @@ Imports System.Reflection
 Imports Mono.Data.Sqlite
 
 ''' <summary>
-''' Base of the typed tables: the table name and its columns ("Name:Type", Type from System),
+''' Base of the typed tables: the table name and its columns ("Name:Type", Type from System, or
+''' "Name:Type:Default" for a column that a new row fills with Default),
 ''' rows of type TRow, Count and a typed indexer, as the generated typed DataSets give them.
 ''' </summary>
 Public MustInherit Class TypedTable(Of TRow As DataRow)
@@ -14,6 +15,7 @@ Public MustInherit Class TypedTable(Of TRow As DataRow)
         For Each column As String In Columns
             Dim part() As String = column.Split(":"c)
             Me.Columns.Add(part(0), Type.GetType("System." & part(1)))
+            If part.Length > 2 Then Me.Columns(part(0)).DefaultValue = part(2)
         Next
     End Sub
 
@@ -118,6 +120,11 @@ Public MustInherit Class SqliteTableAdapter
     Public Function Update(ByVal Row As DataRow) As Integer
         Using da As New SqliteDataAdapter("SELECT * FROM [" & Row.Table.TableName & "]", Connection), cb As New SqliteCommandBuilder(da)
             cb.ConflictOption = ConflictOption.OverwriteChanges
+            ' An added row reads itself back as inserted, so it holds the key the table gave it (a copy
+            ' of the builder's command: the builder writes its own command anew for each row).
+            da.InsertCommand = cb.GetInsertCommand().Clone()
+            da.InsertCommand.CommandText &= "; SELECT * FROM [" & Row.Table.TableName & "] WHERE rowid = last_insert_rowid()"
+            da.InsertCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord
             Return da.Update({Row})
         End Using
     End Function
