@@ -135,6 +135,22 @@ Public Class AdminToolsTests
     End Sub
 
     <Fact>
+    Public Sub ArcFiles_WritesTheEditedAndAddedFolders_AndDeletesTheDeletedOne()
+        Using frm As New CopyArcs
+            frm.Show()
+            Dim grid As DataGridView = frm.ArcFiles3.DataGridView1
+            grid.Rows(2).Cells(2).Value = "Копия 2"
+            frm.ArcFiles3.BindingNavigatorAddNewItem1.PerformClick()
+            grid.CurrentCell = grid.Rows(3).Cells(1)
+            grid.Rows(3).Cells(1).Value = Path.Combine(Data.Folder, "Archive/Copy3")
+            grid.CurrentCell = grid.Rows(1).Cells(1)
+            Answering(Sub() frm.ArcFiles3.BindingNavigatorDeleteItem1.PerformClick())
+            Assert.Equal(4, grid.Rows(2).DataBoundItem.Row.ArcID)
+        End Using
+        Assert.Equal("2 1 /Main Главный архив|2 0 Copy2 Копия 2|2 1 Copy3 ", Data.Query("SELECT group_concat(ParentArcID || ' ' || IsOn || ' ' || substr(FolderArc, -5) || ' ' || DescriptionArc, '|') FROM [Program ArcFolders]"))
+    End Sub
+
+    <Fact>
     Public Sub ShareFiles_AccessTab_AppliesTheFolderDefaults_AndCompacts()
         Dim access As String = Folder("Access", "Склад.mdb|2020-01-01", "Учёт.accdb|2020-01-01", "System.mdw|2020-01-01")
         Data.Query("UPDATE [Program Parameters] SET DefaultPWD = 'pwd' WHERE Parameter = 'FolderAccess'")

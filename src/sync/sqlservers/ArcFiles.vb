@@ -25,18 +25,17 @@ Public Class ArcFiles
         SetColor_GridRow()
     End Sub
 
-    Private Sub ListArcBindingSource_CurrentItemChanged(sender As Object, e As EventArgs)
-        Dim drv As DataRowView = TryCast(ProgramArcFoldersBindingSource.Current(), DataRowView)
-        If drv.Row.RowState = DataRowState.Modified Or drv.Row.RowState = DataRowState.Added Then
-
-            Dim row As MyPrograms.Program_ArcFoldersRow = drv.Row
+    Private Sub ListArcBindingSource_CurrentItemChanged(sender As Object, e As EventArgs) Handles ProgramArcFoldersBindingSource.CurrentItemChanged
+        ' Mono's grid commits the row it leaves as the move makes the next one current, so every
+        ' changed or added row is written, not only the current one.
+        For Each row As MyPrograms.Program_ArcFoldersRow In MyPrograms.Program_ArcFolders.Select("", "", DataViewRowState.ModifiedCurrent Or DataViewRowState.Added)
             Program_ArcFoldersTableAdapter.Update(row)
-        End If
+        Next
     End Sub
 
-    Private Sub BindingNavigatorDeleteItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BindingNavigatorDeleteItem_Click(sender As System.Object, e As System.EventArgs) Handles BindingNavigatorDeleteItem1.Click
         If sender.text = "Удалить" AndAlso MsgBox("Удалить запись?", MsgBoxStyle.OkCancel + MsgBoxStyle.Information, "Админ") = MsgBoxResult.Ok Then
-            Dim drv As DataRowView = TryCast(BindingSource1.Current(), DataRowView)
+            Dim drv As DataRowView = TryCast(ProgramArcFoldersBindingSource.Current(), DataRowView)
             Dim row As MyPrograms.Program_ArcFoldersRow = drv.Row
             Me.Program_ArcFoldersTableAdapter.Delete(row.ArcID)
         End If
