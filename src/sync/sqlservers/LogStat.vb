@@ -13,7 +13,10 @@ Public Class LogStat
 
     End Sub
     Private Sub LogStat_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        ' Mono's grid keeps its rows in step with a filled table only while it has no add row.
+        DataGridView1.AllowUserToAddRows = False
         Me.Program_LogTableAdapter.Fill(Me.DataSetLOG.Program_Log)
+        DataGridView1.AllowUserToAddRows = True
         ' BindingNavigator2 gets no BindingSource at design time, so its buttons stay inactive
         ' until this assignment.
         Me.BindingNavigator2.BindingSource = Me.ProgramLogBindingSource
