@@ -1,6 +1,6 @@
 ' Stand-in for the Active DS type library (activeds.tlb): the interfaces through which a Windows
 ' file server, reached over ADSI as WinNT://, lists its open files and sessions. No such server
-' is here, so nothing implements them.
+' is here: DirectoryEntry.vb stands in for it.
 Namespace ActiveDs
 
     Public Interface IADsCollection
