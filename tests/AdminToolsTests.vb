@@ -155,7 +155,7 @@ Public Class AdminToolsTests
         Dim access As String = Folder("Access", "Склад.mdb|2020-01-01", "Учёт.accdb|2020-01-01", "System.mdw|2020-01-01")
         Data.Query("UPDATE [Program Parameters] SET DefaultPWD = 'pwd' WHERE Parameter = 'FolderAccess'")
         Using frm As New ShareFiles
-            Assert.NotEmpty(Answering(Sub() frm.Show()))
+            Assert.Empty(Answering(Sub() frm.Show()))
             frm.TabControl1.SelectedIndex = 1
             Assert.Equal({"Склад.mdb", "Учёт.accdb", "System.mdw"}, frm.FileMDB.Items.Cast(Of String).Select(Function(f) Path.GetFileName(f)))
             Assert.Equal({Path.Combine(access, "Склад.mdb"), Path.Combine(access, "System.mdw"), "Admin", "pwd"}, {frm.FileMDB.Text, frm.FileMDW.Text, frm.UserName.Text, frm.PasswordMDW.Text})
@@ -163,6 +163,25 @@ Public Class AdminToolsTests
             Dim texts As List(Of String) = Answering(Sub() frm.ButCompact.PerformClick())
             Assert.StartsWith("База данных: " & Path.Combine(access, "Склад.mdb") & " сжата на", texts.Single)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ShareFiles_ListsTheServersOpenFiles_AndDisconnectsOneThroughOpenfiles()
+        Dim home As String = Environment.GetEnvironmentVariable("HOME")
+        Environment.SetEnvironmentVariable("HOME", Data.Folder)
+        Try
+            File.WriteAllLines(Path.Combine(Folder("LanmanServer"), "fileserver.txt"), {"file|\\fileserver\db\Склад.mdb|ivanov", "file|\\fileserver\db\Учёт.accdb|petrov", "session|ivanov|ivanov|PC-IVANOV"})
+            Using frm As New ShareFiles
+                frm.Show()
+                Dim rows As ListView = frm.Controls.Find("Result", True)(0)
+                Assert.Equal({"\\fileserver\db\Склад.mdb ivanov", "\\fileserver\db\Учёт.accdb petrov"}, rows.Items.Cast(Of ListViewItem).Select(Function(item) item.Text & " " & item.SubItems(1).Text))
+                rows.Items(0).Checked = True
+                Answering(Sub() frm.ButDelete.PerformClick())
+                Assert.Equal({"\\fileserver\db\Учёт.accdb"}, rows.Items.Cast(Of ListViewItem).Select(Function(item) item.Text))
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("HOME", home)
+        End Try
     End Sub
 
     ''' <summary>
