@@ -120,8 +120,8 @@ Public MustInherit Class SqliteTableAdapter
     Public Function Update(ByVal Row As DataRow) As Integer
         Using da As New SqliteDataAdapter("SELECT * FROM [" & Row.Table.TableName & "]", Connection), cb As New SqliteCommandBuilder(da)
             cb.ConflictOption = ConflictOption.OverwriteChanges
-            ' An added row reads itself back as inserted, so it holds the key the table gave it (a copy
-            ' of the builder's command: the builder writes its own command anew for each row).
+            ' An added row reads itself back as inserted, so it holds the key the table gave it
+            ' (on a copy of the builder's command: the builder writes its own anew for each row).
             da.InsertCommand = cb.GetInsertCommand().Clone()
             da.InsertCommand.CommandText &= "; SELECT * FROM [" & Row.Table.TableName & "] WHERE rowid = last_insert_rowid()"
             da.InsertCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord
