@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Microsoft.Win32
 Imports ICSharpCode.SharpZipLib.Zip
 
@@ -31,24 +30,6 @@ Public Class AdminToolsTests
     ''' <summary>Count archives for Folder, named for the day Days ago, one an hour from midnight.</summary>
     Private Shared Function Day(ByVal Days As Integer, ByVal Count As Integer) As String()
         Return Enumerable.Range(0, Count).Select(Function(h) Format(Now.AddDays(-Days), "yyyy-MM-dd ") & Format(h, "00") & "_00.zip|2020-01-01").ToArray
-    End Function
-
-    ''' <summary>
-    ''' Runs Action, answering each message box it shows with OK; gives their texts (Mono's message
-    ''' box keeps its text in msgbox_text).
-    ''' </summary>
-    Private Shared Function Answering(ByVal Action As Action) As List(Of String)
-        Dim texts As New List(Of String)
-        Using timer As New Timer With {.Interval = 50, .Enabled = True}
-            AddHandler timer.Tick, Sub()
-                                       For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToArray
-                                           texts.Add(box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
-                                           box.DialogResult = DialogResult.OK
-                                       Next
-                                   End Sub
-            Action()
-        End Using
-        Return texts
     End Function
 
     <Fact>
@@ -124,11 +105,11 @@ Public Class AdminToolsTests
         Folder("Archive/Copy1", "a.zip|2020-01-01")
         Using frm As New CopyArcs
             frm.Show()
-            Answering(Sub() frm.ArcFiles3.Arcs_Copy(True))
+            TestData.Answering(Sub() frm.ArcFiles3.Arcs_Copy(True))
             Assert.Equal("1 файлов скопировано", frm.ArcFiles3.DataGridView1.Rows(1).Cells(3).Value)
             Assert.Equal("1 файлов скопировано", Data.Query("SELECT StatusArc FROM [Program ArcFolders] WHERE FolderArc LIKE '%Copy1'"))
             File.SetLastWriteTime(Path.Combine(Data.Folder, "Archive/Main/a.zip"), #1/1/2021#)
-            Answering(Sub() frm.ArcFiles3.Arcs_Info())
+            TestData.Answering(Sub() frm.ArcFiles3.Arcs_Info())
         End Using
         Assert.Equal("1 файлам требуется обновление", Data.Query("SELECT StatusArc FROM [Program ArcFolders] WHERE FolderArc LIKE '%Copy1'"))
         Assert.Equal(2L, Data.Query("SELECT COUNT(*) FROM [Program ArcFolders] WHERE StatusArc = '' AND DataArc IS NULL"))
@@ -139,24 +120,22 @@ Public Class AdminToolsTests
         Dim access As String = Folder("Access", "Склад.mdb|2020-01-01", "Учёт.accdb|2020-01-01", "System.mdw|2020-01-01")
         Data.Query("UPDATE [Program Parameters] SET DefaultPWD = 'pwd' WHERE Parameter = 'FolderAccess'")
         Using frm As New ShareFiles
-            Assert.NotEmpty(Answering(Sub() frm.Show()))
+            Assert.NotEmpty(TestData.Answering(Sub() frm.Show()))
             frm.TabControl1.SelectedIndex = 1
             Assert.Equal({"Склад.mdb", "Учёт.accdb", "System.mdw"}, frm.FileMDB.Items.Cast(Of String).Select(Function(f) Path.GetFileName(f)))
             Assert.Equal({Path.Combine(access, "Склад.mdb"), Path.Combine(access, "System.mdw"), "Admin", "pwd"}, {frm.FileMDB.Text, frm.FileMDW.Text, frm.UserName.Text, frm.PasswordMDW.Text})
             Assert.Equal(String.Format("{0:dd.MM.yyyy HH:mm:ss}", #1/1/2020#), frm.lblDateUpdated.Text)
-            Dim texts As List(Of String) = Answering(Sub() frm.ButCompact.PerformClick())
+            Dim texts As List(Of String) = TestData.Answering(Sub() frm.ButCompact.PerformClick())
             Assert.StartsWith("База данных: " & Path.Combine(access, "Склад.mdb") & " сжата на", texts.Single)
         End Using
     End Sub
 
     ''' <summary>
-    ''' Runs Callback in a new domain whose registry and home are in the test's folder: Mono reads
-    ''' MONO_REGISTRY_PATH when a domain first uses the registry (this one already has).
+    ''' Runs Callback in a new domain whose registry is in the test's folder, as its home is (TestData):
+    ''' Mono reads MONO_REGISTRY_PATH when a domain first uses the registry (this one already has).
     ''' </summary>
     Private Sub InRegistryDomain(ByVal Callback As CrossAppDomainDelegate)
-        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(Data.Folder, "registry"))
-        Dim home As String = Environment.GetEnvironmentVariable("HOME")
-        Environment.SetEnvironmentVariable("HOME", Data.Folder)
+        Data.SetEnvironment("MONO_REGISTRY_PATH", Path.Combine(Data.Folder, "registry"))
         Dim domain As AppDomain = AppDomain.CreateDomain("registry", Nothing, AppDomain.CurrentDomain.SetupInformation)
         Try
             domain.SetData("Database", Data.Database)
@@ -164,7 +143,6 @@ Public Class AdminToolsTests
             domain.DoCallBack(Callback)
         Finally
             AppDomain.Unload(domain)
-            Environment.SetEnvironmentVariable("HOME", home)
         End Try
     End Sub
 
@@ -191,7 +169,7 @@ Public Class AdminToolsTests
         Using frm As New RegDLL
             frm.Show()
             frm.cbMacrosOK.Checked = True
-            Assert.Equal({"Команда настройки макросов выполнена!"}, Answering(Sub() frm.OK_Button.PerformClick()))
+            Assert.Equal({"Команда настройки макросов выполнена!"}, TestData.Answering(Sub() frm.OK_Button.PerformClick()))
         End Using
         Assert.Equal(1, Registry.CurrentUser.OpenSubKey("Software\Microsoft\Office\1.0\Access\Security").GetValue("VBAWarnings"))
     End Sub
@@ -204,7 +182,7 @@ Public Class AdminToolsTests
             frm.TabControl1.SelectedIndex = 1
             For Each clsid As String In {"{first}", "{second}"}
                 Registry.ClassesRoot.CreateSubKey("MSComctlLib.ListViewCtrl\CLSID").SetValue("", clsid)
-                Assert.Equal({"Команда настройки библиотек выполнена!"}, Answering(Sub() frm.OK_Button.PerformClick()))
+                Assert.Equal({"Команда настройки библиотек выполнена!"}, TestData.Answering(Sub() frm.OK_Button.PerformClick()))
                 Assert.Null(Registry.ClassesRoot.OpenSubKey("MSComctlLib.ListViewCtrl"))
             Next
         End Using

@@ -14,7 +14,6 @@ Public Class ProgramJobsTests
 
     Public Sub New()
         Data.CopyDistribution()
-        Data.Query("UPDATE [Program Parameters] SET ParameterValue = ? WHERE Parameter = ?", Path.Combine(Data.Folder, "user"), "App.UserFolder")
     End Sub
 
     Private Shared Function Program(ByVal ProgramID As Integer) As MyPrograms.ProgramFilesRow

@@ -3,19 +3,30 @@ Imports System.IO
 ''' <summary>
 ''' A fresh settings database for each test, made from the program's script in App_Data beside the
 ''' program (where it looks for it) with a temporary folder as its @AppDir, and the program pointed
-''' at it through My.Settings.
+''' at it through My.Settings. The user folder (App.UserFolder), HOME (where the stand-ins record)
+''' and the desktop lie in the temporary folder too.
 ''' </summary>
 Public Class TestData
     Implements IDisposable
 
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "catalog-test-" & Guid.NewGuid.ToString("N"))
     Public ReadOnly Database As String
+    Private ReadOnly Kept As New Dictionary(Of String, String)
 
     Public Sub New()
         Database = MakeDatabase(Setup.GetPathApplication("App_Data/Setting_LeaderSoft_35.mdb"))
         My.Settings.DatabaseName = Database
         Setup.Folders.Clear()
         Setup.DISTRIB_BY_IP = Nothing
+        Query("UPDATE [Program Parameters] SET ParameterValue = ? WHERE Parameter = ?", Path.Combine(Folder, "user"), "App.UserFolder")
+        SetEnvironment("HOME", Folder)
+        SetEnvironment("XDG_DESKTOP_DIR", Path.Combine(Folder, "Desktop"))
+    End Sub
+
+    ''' <summary>Sets an environment variable for the test; Dispose puts its value back.</summary>
+    Public Sub SetEnvironment(ByVal Name As String, ByVal Value As String)
+        If Not Kept.ContainsKey(Name) Then Kept(Name) = Environment.GetEnvironmentVariable(Name)
+        Environment.SetEnvironmentVariable(Name, Value)
     End Sub
 
     ''' <summary>A settings database made from the script (a name alone: in the temporary folder).</summary>
@@ -83,7 +94,28 @@ Public Class TestData
         Return False
     End Function
 
+    ''' <summary>
+    ''' Runs Action, answering each message box it shows with OK; gives their texts (Mono's message
+    ''' box keeps its text in msgbox_text).
+    ''' </summary>
+    Public Shared Function Answering(ByVal Action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Using timer As New Timer With {.Interval = 50, .Enabled = True}
+            AddHandler timer.Tick, Sub()
+                                       For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToArray
+                                           texts.Add(box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                                           box.DialogResult = DialogResult.OK
+                                       Next
+                                   End Sub
+            Action()
+        End Using
+        Return texts
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        For Each variable In Kept
+            Environment.SetEnvironmentVariable(variable.Key, variable.Value)
+        Next
         Try
             Directory.Delete(Folder, True)
         Catch
