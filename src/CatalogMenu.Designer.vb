@@ -125,6 +125,7 @@ Partial Class CatalogMenu
         'ComboBox_Setting
         '
         Me.ComboBox_Setting.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.ComboBox_Setting.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox_Setting.Font = New System.Drawing.Font("Arial Narrow", 10.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.ComboBox_Setting.FormattingEnabled = True
         Me.ComboBox_Setting.Location = New System.Drawing.Point(0, 78)
