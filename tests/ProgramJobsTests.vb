@@ -46,17 +46,23 @@ Public Class ProgramJobsTests
     End Sub
 
     <Fact>
-    Public Sub WorkingVersion_ChosenOnTheCardStartsThatVersionsFile()
+    Public Sub WorkingVersion_CopiedThroughItsFormIsOfferedOnTheCard_AndChosenThereStartsThatVersionsFile()
         Setup.ProgActivate(Nothing, 12, False)
         Dim row As MyPrograms.ProgramFilesRow = Program(12)
         Dim version As String = Path.Combine(App.Folder(App.FolderType.Рабочие_версии, False), App.GetProgramNameWithVersion(row))
         Assert.Equal("Склад " & IO.File.GetLastWriteTime(Setup.GetZipFileName(row)).ToString("yyyy.MM.dd"), Path.GetFileName(version))
-        My.Computer.FileSystem.CopyDirectory(App.GetFolderWithID(row), version)
-        Dim file As String = App.FindFileByName(row.FileApp, App.GetAllVersion(row).Single)
-        Assert.Equal(Path.Combine(version, "program.exe"), file)
-        App.SelectedProgram(row.ProgramID) = file
-        Using list As New ProgramList
-            list.Program_Start(row)
+        Using copy As New ProgramList_CopyProgram(row)
+            copy.Show()
+            TestData.Answering(Sub() copy.ButOK.PerformClick())
+        End Using
+        Using host As New Form, list As New ProgramList
+            host.Controls.Add(list)
+            host.Show()
+            list.SetProgramCaption(row)
+            Dim card As ProgramInfo = list.Panel_Caption.Controls(0)
+            card.NumberVersion.SelectedValue = Path.Combine(version, "program.exe")
+            Assert.Equal(Path.Combine(version, "program.exe"), card.NumberVersion.SelectedValue)
+            card.ButExe.PerformClick()
         End Using
         App.SelectedProgram.Clear()
         Assert.True(TestData.WaitForFile(Path.Combine(version, "starts.txt")))
