@@ -181,8 +181,9 @@ Public Class ProgramInfo
         Dim kvp_select As New KeyValuePair(Of String, String)
         ' Only a change made by the user is stored. Selection changes raised by binding the
         ' DataSource or by setting SelectedValue in SetListPrograms happen while the combo is not
-        ' focused and are ignored.
-        If (NumberVersion.Focused) Then
+        ' focused and its list is closed, and are ignored; a pick from the open list may come
+        ' without the focus under Mono.
+        If (NumberVersion.Focused Or NumberVersion.DroppedDown) Then
 
             If Not (NumberVersion.SelectedValue Is Nothing) And Not Prog Is Nothing Then
                 kvp_select = CType(NumberVersion.SelectedItem, KeyValuePair(Of String, String))
