@@ -143,10 +143,6 @@ Namespace DataSetArcTableAdapters
     Public Class Program_ArcFilesTableAdapter
         Inherits SqliteTableAdapter
 
-        Public Sub New()
-            MyBase.New(My.Settings.AccessConnectionString1)
-        End Sub
-
         Public Function Fill(ByVal dataTable As DataSetArc.Program_ArcFilesDataTable) As Integer
             Return FillTable(dataTable, "SELECT * FROM [Program ArcFiles]")
         End Function
@@ -155,10 +151,6 @@ Namespace DataSetArcTableAdapters
     Public Class Program_ActiveXTableAdapter
         Inherits SqliteTableAdapter
 
-        Public Sub New()
-            MyBase.New(My.Settings.AccessConnectionString1)
-        End Sub
-
         Public Function Fill(ByVal dataTable As DataSetArc.Program_ActiveXDataTable) As Integer
             Return FillTable(dataTable, "SELECT * FROM [Program ActiveX] ORDER BY ActiveXID")
         End Function
@@ -166,10 +158,6 @@ Namespace DataSetArcTableAdapters
 
     Public Class Program_ParametersTableAdapter
         Inherits SqliteTableAdapter
-
-        Public Sub New()
-            MyBase.New(My.Settings.AccessConnectionString1)
-        End Sub
 
         Public Function GetData(ByVal Parameter As String) As DataSetArc.Program_ParametersDataTable
             Dim dataTable As New DataSetArc.Program_ParametersDataTable

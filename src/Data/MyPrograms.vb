@@ -369,10 +369,6 @@ Namespace MyProgramsTableAdapters
         ' ParentID is the menu entry that the program's group belongs to.
         Private Const SelectProgram As String = "SELECT p.*, g.ParentID FROM ProgramFiles p LEFT JOIN ProgramGroups g ON g.GroupID = p.GroupID "
 
-        Public Sub New()
-            MyBase.New(My.Settings.AccessConnectionString1)
-        End Sub
-
         Public Function Fill(ByVal dataTable As MyPrograms.ProgramFilesDataTable, ByVal ParentID As Integer) As Integer
             Return FillTable(dataTable, SelectProgram & "WHERE g.ParentID = ? ORDER BY p.ProgramID", ParentID)
         End Function
@@ -419,10 +415,6 @@ Namespace MyProgramsTableAdapters
     Public Class ProgramFoldersTableAdapter
         Inherits SqliteTableAdapter
 
-        Public Sub New()
-            MyBase.New(My.Settings.AccessConnectionString1)
-        End Sub
-
         Public Function Fill(ByVal dataTable As MyPrograms.ProgramFoldersDataTable) As Integer
             Return FillTable(dataTable, "SELECT * FROM ProgramFolders")
         End Function
@@ -430,10 +422,6 @@ Namespace MyProgramsTableAdapters
 
     Public Class ProgramGroupsTableAdapter
         Inherits SqliteTableAdapter
-
-        Public Sub New()
-            MyBase.New(My.Settings.AccessConnectionString1)
-        End Sub
 
         Public Function Fill(ByVal dataTable As MyPrograms.ProgramGroupsDataTable, ByVal ParentID As Integer) As Integer
             Return FillTable(dataTable, "SELECT * FROM ProgramGroups WHERE ParentID = ? ORDER BY SortPos", ParentID)
@@ -452,10 +440,6 @@ Namespace MyProgramsTableAdapters
     Public Class Program_RolesTableAdapter
         Inherits SqliteTableAdapter
 
-        Public Sub New()
-            MyBase.New(My.Settings.AccessConnectionString1)
-        End Sub
-
         Public Function FillByRoleName(ByVal dataTable As MyPrograms.Program_RolesDataTable, ByVal RoleName As String) As Integer
             Return FillTable(dataTable, "SELECT * FROM [Program Roles] WHERE RoleName = ?", RoleName)
         End Function
@@ -465,10 +449,6 @@ Namespace MyProgramsTableAdapters
     Public Class MenuTableAdapter
         Inherits SqliteTableAdapter
 
-        Public Sub New()
-            MyBase.New(My.Settings.AccessConnectionString1)
-        End Sub
-
         Public Function Fill(ByVal dataTable As MyPrograms.MenuDataTable) As Integer
             Return FillTable(dataTable, "SELECT GroupID, GroupName, RoleGroups, RoleComputers FROM ProgramGroups WHERE ParentID = 0 ORDER BY SortPos")
         End Function
@@ -477,10 +457,6 @@ Namespace MyProgramsTableAdapters
     Public Class ProgramMainArcsTableAdapter
         Inherits SqliteTableAdapter
 
-        Public Sub New()
-            MyBase.New(My.Settings.AccessConnectionString1)
-        End Sub
-
         Public Function FillArcs(ByVal dataTable As MyPrograms.ProgramMainArcsDataTable) As Integer
             Return FillTable(dataTable, "SELECT * FROM ProgramMainArcs ORDER BY ArcID")
         End Function
@@ -488,10 +464,6 @@ Namespace MyProgramsTableAdapters
 
     Public Class Program_ArcFoldersTableAdapter
         Inherits SqliteTableAdapter
-
-        Public Sub New()
-            MyBase.New(My.Settings.AccessConnectionString1)
-        End Sub
 
         Public Function Fill(ByVal dataTable As MyPrograms.Program_ArcFoldersDataTable, ByVal ParentArcID As Integer) As Integer
             ' A row added to the table belongs to the main archive it was filled for.

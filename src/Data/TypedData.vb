@@ -78,6 +78,11 @@ Public MustInherit Class SqliteTableAdapter
         Connection = New SqliteConnection(ConnectionString)
     End Sub
 
+    ''' <summary>An adapter on the settings database.</summary>
+    Protected Sub New()
+        Me.New(My.Settings.AccessConnectionString1)
+    End Sub
+
     Private Function NewCommand(ByVal Sql As String, ByVal Values() As Object) As SqliteCommand
         Dim cmd As New SqliteCommand(Sql, Connection)
         For Each value As Object In Values
