@@ -219,6 +219,12 @@ Public Class ProgramList
     End Sub
 
     Public Sub SetStatus(ByVal row As ProgramFilesRow)
+        ' The program's item is drawn as CreateListProgram draws it: grey while not installed.
+        For Each item As ListViewItem In ListViewMenu.Items
+            If CType(item.Tag, ProgramFilesRow).ProgramID = row.ProgramID Then
+                item.ForeColor = If(galdelix.Win.Setup.ProgramExists(row, ""), Color.Black, Color.Gray)
+            End If
+        Next
     End Sub
 
 

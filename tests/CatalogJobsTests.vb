@@ -99,6 +99,15 @@ Public Class CatalogJobsTests
     End Sub
 
     <Fact>
+    Public Sub Delete_GreysTheProgramsItemAtOnce()
+        Setup.ProgActivate(Nothing, 12, False)
+        Dim list As ProgramList = Catalog().CatalogMenu2.ProgramList1
+        list.ListViewMenu.Items(0).Selected = True
+        TestData.Answering(Sub() list.MenuItem_DeleteFolder.PerformClick())
+        Assert.Equal(Drawing.Color.Gray, list.ListViewMenu.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Склад").ForeColor)
+    End Sub
+
+    <Fact>
     Public Sub FoldersAndWebLink_OpenInExplorer_ShortcutOnTheDesktop()
         Setup.ProgActivate(Nothing, 12, False)
         Dim list As ProgramList = Catalog().CatalogMenu2.ProgramList1
