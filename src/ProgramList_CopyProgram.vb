@@ -28,7 +28,9 @@ Partial Public Class ProgramList_CopyProgram
     End Sub
 
     Private Sub ButCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButCancel.Click
-        Me.Dispose()
+        ' Closed, not disposed: under Mono a dialog disposed in its own ShowDialog leaves the catalog
+        ' disabled.
+        Me.Close()
     End Sub
 
     Private Sub CreateIconDesktop(ByVal FolderOut As String)
