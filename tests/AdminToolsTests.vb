@@ -132,6 +132,23 @@ Public Class AdminToolsTests
     End Sub
 
     <Fact>
+    Public Sub ArcFiles_AFolderAddedWithTheNavigatorIsWrittenAndCopiedOnceAButtonIsPressed()
+        Folder("Archive/Main", "a.zip|2020-01-01")
+        Dim copy As String = Path.Combine(Data.Folder, "Archive/Copy3")
+        Using frm As New CopyArcs
+            frm.Show()
+            Dim grid As DataGridView = frm.ArcFiles3.DataGridView1
+            frm.ArcFiles3.BindingNavigatorAddNewItem1.PerformClick()
+            grid.Select()
+            grid.CurrentCell = grid.Rows(3).Cells(1)
+            grid.Rows(3).Cells(1).Value = copy
+            frm.ButCopyArcs.Select()
+            Assert.Equal({"Данные скопированы!"}, TestData.Answering(Sub() frm.ArcFiles3.Arcs_Copy(True)))
+        End Using
+        Assert.True(File.Exists(Path.Combine(copy, "a.zip")))
+    End Sub
+
+    <Fact>
     Public Sub ShareFiles_AccessTab_AppliesTheFolderDefaults_AndCompacts()
         Dim access As String = Folder("Access", "Склад.mdb|2020-01-01", "Учёт.accdb|2020-01-01", "System.mdw|2020-01-01")
         Data.Query("UPDATE [Program Parameters] SET DefaultPWD = 'pwd' WHERE Parameter = 'FolderAccess'")

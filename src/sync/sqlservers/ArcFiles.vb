@@ -14,10 +14,10 @@ Public Class ArcFiles
         ' Clearing first makes a refill for another ParentArcID replace the rows rather than add
         ' to them.
         Me.Program_ArcFoldersTableAdapter.ClearBeforeFill = True
-        ' Mono's grid keeps its rows in step with a refilled table only while it has no add row.
+        ' Mono's grid keeps its rows in step with the table only while it has no add row of its
+        ' own, so rows are added with the navigator's Добавить.
         DataGridView1.AllowUserToAddRows = False
         Me.Program_ArcFoldersTableAdapter.Fill(MyPrograms.Program_ArcFolders, ParentArcID)
-        DataGridView1.AllowUserToAddRows = True
     End Sub
 
     Private Sub ArcFiles_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -31,6 +31,20 @@ Public Class ArcFiles
         For Each row As MyPrograms.Program_ArcFoldersRow In MyPrograms.Program_ArcFolders.Select("", "", DataViewRowState.ModifiedCurrent Or DataViewRowState.Added)
             Program_ArcFoldersTableAdapter.Update(row)
         Next
+    End Sub
+
+    Private Sub ProgramArcFoldersBindingSource_ListChanged(sender As Object, e As System.ComponentModel.ListChangedEventArgs) Handles ProgramArcFoldersBindingSource.ListChanged
+        ' Mono's grid adds a row at its end at each ItemAdded, and the view raises it again as the
+        ' navigator's new row is committed: that second row, which no item is bound to, goes.
+        If e.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded AndAlso DataGridView1.Rows.Count > ProgramArcFoldersBindingSource.Count Then
+            DataGridView1.Rows.RemoveAt(DataGridView1.Rows.Count - 1)
+        End If
+    End Sub
+
+    Private Sub DataGridView1_Validated(sender As Object, e As EventArgs) Handles DataGridView1.Validated
+        ' A row still being edited or added is committed, and so written, as the focus leaves the
+        ' grid for one of the form's buttons, as it is when another row is clicked.
+        ProgramArcFoldersBindingSource.EndEdit()
     End Sub
 
     Private Sub BindingNavigatorDeleteItem_Click(sender As System.Object, e As System.EventArgs) Handles BindingNavigatorDeleteItem1.Click
