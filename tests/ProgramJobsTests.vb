@@ -46,6 +46,26 @@ Public Class ProgramJobsTests
     End Sub
 
     <Fact>
+    Public Sub Update_AFolderRowForThisComputersIPListedBeforeTheOthersLeavesThemFound()
+        Dim byIP As String = FolderByIP()
+        File.Copy(Path.Combine(Data.Folder, "Distrib", "0013_Блокнот.zip"), byIP & "0013_Блокнот.zip")
+        Assert.Equal(Path.Combine(Data.Folder, "Programs") & "/", Setup.GetFolder(2))
+        Assert.Equal(byIP, Setup.DISTRIB_BY_IP)
+        Assert.True(Setup.ProgActivate(Program(13), 13, False))
+        Assert.True(File.Exists(Path.Combine(Data.Folder, "Programs", "0013_Блокнот", "program.exe")))
+    End Sub
+
+    ''' <summary>An empty folder for this computer's IP, its row listed before the applications' folder (2).</summary>
+    Private Function FolderByIP() As String
+        Dim folder As String = Path.Combine(Data.Folder, "ByIP") & "/"
+        Directory.CreateDirectory(folder)
+        Data.Query("DELETE FROM ProgramFolders WHERE FolderID = 2")
+        Data.Query("INSERT INTO ProgramFolders (FolderID, Folder, ClientIP1, ClientIP2) VALUES (7, ?, '1.0.0.0', '255.255.255.255'), (2, ?, '', '')",
+                   folder, Path.Combine(Data.Folder, "Programs") & "/")
+        Return folder
+    End Function
+
+    <Fact>
     Public Sub WorkingVersion_CopiedThroughItsFormIsOfferedOnTheCard_AndChosenThereStartsThatVersionsFile()
         Setup.ProgActivate(Nothing, 12, False)
         Dim row As MyPrograms.ProgramFilesRow = Program(12)

@@ -361,9 +361,9 @@ L0:
                     Else
                         For Each ip As Long In GetIPv4Address()
                             'Если IP входит в диапазон IP, то запись включается в папки.
-                            If ip >= IP1 And ip <= IP2 Then
+                            If ip >= IP1 And ip <= IP2 And DISTRIB_BY_IP Is Nothing Then
                                 DISTRIB_BY_IP = row.Folder
-                                GoTo setbyip
+                                Exit For
                             End If
                         Next
                     End If
