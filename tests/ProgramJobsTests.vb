@@ -55,6 +55,13 @@ Public Class ProgramJobsTests
         Assert.True(File.Exists(Path.Combine(Data.Folder, "Programs", "0013_Блокнот", "program.exe")))
     End Sub
 
+    <Fact>
+    Public Sub Update_WithNoZipInTheFolderChosenByIPTheParentFoldersZipIsInstalledAndReported()
+        FolderByIP()
+        Assert.True(Setup.ProgActivate(Program(13), 13, False))
+        Assert.True(File.Exists(Path.Combine(Data.Folder, "Programs", "0013_Блокнот", "program.exe")))
+    End Sub
+
     ''' <summary>An empty folder for this computer's IP, its row listed before the applications' folder (2).</summary>
     Private Function FolderByIP() As String
         Dim folder As String = Path.Combine(Data.Folder, "ByIP") & "/"

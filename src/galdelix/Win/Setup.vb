@@ -160,7 +160,7 @@ Public Class Setup
                         End If
                     End If
                 ElseIf CompareManifestResult = -1 Then
-                    InstallProgram(row, ZipFolder.ParentFolderID)
+                    InstallProgram = InstallProgram(row, ZipFolder.ParentFolderID)
                 End If
             End If
         Catch ex As Exception
