@@ -65,7 +65,8 @@ Public Class Setup
     End Function
     Public Shared Function SetFileZIP(ProgramID As Long) As Boolean
         Try
-
+            ZipFileIN = ""
+            ZipFileOUT = ""
             If ProgramID <> 0 Then
 
                 SetArcFolders()
@@ -104,6 +105,7 @@ Public Class Setup
                         File.Delete(ZipFileOUT)
 
                     Catch ex As Exception
+                        MyLog.AddLog(ex, "Ошибка")
                     End Try
 
 
@@ -242,6 +244,7 @@ Public Class Setup
         reg.Close()
 
         iStart = InStr(1, GetOfficeAppPath, sEXE, 1)
+        If iStart = 0 Then GoTo L0
 
         GetOfficeAppPath = Left$(GetOfficeAppPath, iStart + Len(sEXE) - 1)
 
@@ -467,6 +470,7 @@ setbyip:
 
             Else
                 MsgBox("Архив программы не найден, поэтому программа не может быть запущена!", MsgBoxStyle.Critical, "Администратор")
+                ProgActivate = False
 
             End If
 
@@ -649,7 +653,7 @@ setbyip:
             direkt = New System.IO.DirectoryInfo(folderName & "\")
             myFileInfoArray = direkt.GetFiles(Path.GetFileName(File_Exe))
             For Each fi In myFileInfoArray
-                If (GetLastFile < fi.Name) Or GetLastFile = "" Then
+                If (GetLastFile < direkt.FullName & fi.Name) Or GetLastFile = "" Then
                     GetLastFile = direkt.FullName & fi.Name
                 End If
             Next fi
