@@ -5,7 +5,7 @@ Namespace galdelix.Win
 Public Class Programs
     ''' <summary>
     ''' Rebuilds the groups, images and items of the list. When IsFavorite is True, ParentID is
-    ''' ignored. Errors are swallowed, but layout and cursor are restored after the Try either way.
+    ''' ignored. Errors are logged, and layout and cursor are restored after the Try either way.
     ''' </summary>
     Public Shared Function CreateListProgram(ByRef myListView As ListView, ByVal AllImages As ImageList, Optional ByVal ParentID As Long = 0, _
                                       Optional ByVal IsFavorite As Boolean = False) As Long
@@ -60,7 +60,7 @@ Public Class Programs
                         If AllImages.Images.ContainsKey(imgPath) = False Then
                             Dim NewImage As Image
                             NewImage = CreateImage(AllImages, imgPath)
-                            AllImages.Images.Add(imgPath, NewImage)
+                            If NewImage IsNot Nothing Then AllImages.Images.Add(imgPath, NewImage)
                         End If
                         row("ImagePath") = imgPath
                     End If
@@ -73,7 +73,7 @@ Public Class Programs
                                 If AllImages.Images.ContainsKey(imgPath) = False Then
                                     Dim NewImage As Image
                                     NewImage = CreateImage(AllImages, imgPath)
-                                    AllImages.Images.Add(imgPath, NewImage)
+                                    If NewImage IsNot Nothing Then AllImages.Images.Add(imgPath, NewImage)
                                 End If
                                 row("ImagePath") = imgPath
                                 Exit For
@@ -105,6 +105,7 @@ Public Class Programs
             End If
             ProgramFilesTableAdapter.Dispose()
         Catch ex As Exception
+            MyLog.AddLog(ex, "Ошибка")
         End Try
         myListView.EndUpdate()
         myListView.ResumeLayout(False)
@@ -120,10 +121,10 @@ Public Class Programs
         Dim newsize As Size = List.ImageSize
         Dim width As Integer = newsize.Width
         Dim height As Integer = newsize.Height
-        Dim img As Image = Image.FromFile(path)
-        Dim SaveHeight As Integer = img.Size.Height
-        Dim SaveWidth As Integer = img.Size.Width
         Try
+            Dim img As Image = Image.FromFile(path)
+            Dim SaveHeight As Integer = img.Size.Height
+            Dim SaveWidth As Integer = img.Size.Width
             If img.Size.Width <> width Or img.Size.Height <> height Then
                 Using newBitmap As New Bitmap(width, height)
                     Using tempGraphic As Graphics = Graphics.FromImage(newBitmap)
@@ -144,6 +145,7 @@ Public Class Programs
                         Dim x As Integer = Int((width - SaveWidth) / 2)
                         Dim y As Integer = Int((height - SaveHeight) / 2)
                         tempGraphic.DrawImage(img, x, y, SaveWidth, SaveHeight)
+                        img.Dispose()
                         ' The result is re-read from PNG bytes, so it does not depend on
                         ' newBitmap, which the Using disposes. The stream is left open because an
                         ' image from FromStream needs it for its lifetime.
