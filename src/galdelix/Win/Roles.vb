@@ -161,7 +161,7 @@ Public Class Roles
         Try
 
             'Создаем объект обработки AD сервера
-            Dim ds As New System.DirectoryServices.DirectorySearcher
+            Using ds As New System.DirectoryServices.DirectorySearcher
             With ds
                 .Filter = "sAMAccountName=" & strGroupName 'фильтр объекта
                 .PropertiesToLoad.Add("member") 'свойства входные
@@ -205,6 +205,7 @@ Public Class Roles
                 End Try
 
             End With
+            End Using
 
             Return SL
 
