@@ -65,7 +65,8 @@ Public Class Setup
     End Function
     Public Shared Function SetFileZIP(ProgramID As Long) As Boolean
         Try
-
+            ZipFileIN = ""
+            ZipFileOUT = ""
             If ProgramID <> 0 Then
 
                 SetArcFolders()
@@ -104,6 +105,7 @@ Public Class Setup
                         File.Delete(ZipFileOUT)
 
                     Catch ex As Exception
+                        MyLog.AddLog(ex, "Ошибка")
                     End Try
 
 
@@ -160,7 +162,7 @@ Public Class Setup
                         End If
                     End If
                 ElseIf CompareManifestResult = -1 Then
-                    InstallProgram(row, ZipFolder.ParentFolderID)
+                    InstallProgram = InstallProgram(row, ZipFolder.ParentFolderID)
                 End If
             End If
         Catch ex As Exception
@@ -242,6 +244,7 @@ Public Class Setup
         reg.Close()
 
         iStart = InStr(1, GetOfficeAppPath, sEXE, 1)
+        If iStart = 0 Then GoTo L0
 
         GetOfficeAppPath = Left$(GetOfficeAppPath, iStart + Len(sEXE) - 1)
 
@@ -361,9 +364,9 @@ L0:
                     Else
                         For Each ip As Long In GetIPv4Address()
                             'Если IP входит в диапазон IP, то запись включается в папки.
-                            If ip >= IP1 And ip <= IP2 Then
+                            If ip >= IP1 And ip <= IP2 And DISTRIB_BY_IP Is Nothing Then
                                 DISTRIB_BY_IP = row.Folder
-                                GoTo setbyip
+                                Exit For
                             End If
                         Next
                     End If
@@ -467,6 +470,7 @@ setbyip:
 
             Else
                 MsgBox("Архив программы не найден, поэтому программа не может быть запущена!", MsgBoxStyle.Critical, "Администратор")
+                ProgActivate = False
 
             End If
 
@@ -649,7 +653,7 @@ setbyip:
             direkt = New System.IO.DirectoryInfo(folderName & "\")
             myFileInfoArray = direkt.GetFiles(Path.GetFileName(File_Exe))
             For Each fi In myFileInfoArray
-                If (GetLastFile < fi.Name) Or GetLastFile = "" Then
+                If (GetLastFile < direkt.FullName & fi.Name) Or GetLastFile = "" Then
                     GetLastFile = direkt.FullName & fi.Name
                 End If
             Next fi
