@@ -17,44 +17,47 @@ Public Class ZipProgress
         ' The code page is a shared library setting, so it also applies to every later zip read in
         ' the process.
         ICSharpCode.SharpZipLib.Zip.ZipConstants.DefaultCodePage = 866
-        Dim s As ICSharpCode.SharpZipLib.Zip.ZipInputStream = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(New FileStream(zip, FileMode.Open, FileAccess.Read))
+        Using s As ICSharpCode.SharpZipLib.Zip.ZipInputStream = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(New FileStream(zip, FileMode.Open, FileAccess.Read))
 
-        Dim theEntry As ICSharpCode.SharpZipLib.Zip.ZipEntry = s.GetNextEntry()
-        If Not (theEntry Is Nothing) Then
-            Dim directoryName As String = theEntry.Name
-            If IsNumeric(directoryName.Substring(0, 4)) Then
-                result = directoryName.Substring(5, directoryName.Length - 6)
-            Else
-                result = directoryName.Substring(0, directoryName.Length - 1)
+            Dim theEntry As ICSharpCode.SharpZipLib.Zip.ZipEntry = s.GetNextEntry()
+            If Not (theEntry Is Nothing) Then
+                Dim directoryName As String = theEntry.Name
+                If directoryName.Length >= 4 AndAlso IsNumeric(directoryName.Substring(0, 4)) Then
+                    result = Mid(directoryName, 6, Math.Max(directoryName.Length - 6, 0))
+                Else
+                    result = directoryName.Substring(0, directoryName.Length - 1)
+                End If
             End If
-        End If
-        s.Close()
+        End Using
 
         Return result
     End Function
 
     ''' <summary>
-    ''' Returns True only when every entry was processed without an exception, and closes the form
-    ''' whenever the archive exists.
+    ''' Returns True only when every entry was processed without an exception and every file was
+    ''' replaced, and closes the form whenever the archive exists.
     ''' </summary>
     Public Function ExtractArchive(zip As String, outPath As String) As Boolean
+        Dim s As ICSharpCode.SharpZipLib.Zip.ZipInputStream = Nothing
         Try
             ExtractArchive = False
+            RenameFailed = False
             If Not File.Exists(zip) Then Exit Function
 
             Me.Visible = True
             Call Center()
 
             ICSharpCode.SharpZipLib.Zip.ZipConstants.DefaultCodePage = 866
-            Dim s As ICSharpCode.SharpZipLib.Zip.ZipInputStream = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(New FileStream(zip, FileMode.Open, FileAccess.Read))
+            s = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(New FileStream(zip, FileMode.Open, FileAccess.Read))
             Dim theEntry As ICSharpCode.SharpZipLib.Zip.ZipEntry = s.GetNextEntry()
 
             ProgressBar1.Value = 0
 
-            ' This first pass only adds the entry lengths to the bar's current maximum; the stream
-            ' reads forward only, so it is reopened for the data.
+            ' This first pass only adds the entry sizes to the bar's current maximum; the stream
+            ' reads forward only, so it is reopened for the data. A zip written as a stream gives a
+            ' size only after the entry's data, so such an entry adds nothing here.
             While (Not (theEntry Is Nothing))
-                ProgressBar1.Maximum += s.Length
+                ProgressBar1.Maximum += Math.Max(theEntry.Size, 0)
                 theEntry = s.GetNextEntry()
             End While
             s.Close()
@@ -98,23 +101,23 @@ Public Class ZipProgress
                         File.Delete(outFileTmp)
                     End If
 
-                    Dim streamWriter As FileStream = New FileStream(outFileTmp, FileMode.Create, FileAccess.Write)
-                    Dim Size As Integer = 2048
-                    ' The array bound is Size, so the buffer holds 2049 bytes.
-                    Dim data(Size) As Byte
+                    Using streamWriter As FileStream = New FileStream(outFileTmp, FileMode.Create, FileAccess.Write)
+                        Dim Size As Integer = 2048
+                        ' The array bound is Size, so the buffer holds 2049 bytes.
+                        Dim data(Size) As Byte
 
-                    While True
-                        Size = s.Read(data, 0, data.Length)
-                        If (Size > 0) Then
-                            streamWriter.Write(data, 0, Size)
-                            ProgressBar1.Value += Size
-                            ' DoEvents lets the bar repaint during the copy.
-                            System.Windows.Forms.Application.DoEvents()
-                        Else
-                            Exit While
-                        End If
-                    End While
-                    streamWriter.Close()
+                        While True
+                            Size = s.Read(data, 0, data.Length)
+                            If (Size > 0) Then
+                                streamWriter.Write(data, 0, Size)
+                                ProgressBar1.Value = Math.Min(ProgressBar1.Value + Size, ProgressBar1.Maximum)
+                                ' DoEvents lets the bar repaint during the copy.
+                                System.Windows.Forms.Application.DoEvents()
+                            Else
+                                Exit While
+                            End If
+                        End While
+                    End Using
 
 
                     Dim fltemp As String = Path.GetFileNameWithoutExtension(outFileTmp) & ".*"
@@ -131,11 +134,12 @@ Public Class ZipProgress
                 theEntry = s.GetNextEntry()
             End While
             s.Close()
-            ExtractArchive = True
+            ExtractArchive = Not RenameFailed
 
             MyLog.AddLog(TraceEventType.Information, "Разархивирован файл", zip & " разархивирован в  папку " & outPath)
         Catch ex As Exception
             MyLog.AddLog(ex, "Ошибка")
+            If s IsNot Nothing Then s.Close()
         End Try
         Me.Close()
     End Function
@@ -152,9 +156,12 @@ Public Class ZipProgress
         Return full.StartsWith(root, StringComparison.OrdinalIgnoreCase)
     End Function
 
+    ' Set when a file of the archive could not be replaced, so that ExtractArchive returns False.
+    Private RenameFailed As Boolean
+
     ''' <summary>
     ''' If overwriting fails, the old file is kept as .old and the move is retried; a leftover .tmp
-    ''' is then deleted, ignoring errors.
+    ''' is then deleted, ignoring errors. If the retry fails too, RenameFailed is set.
     ''' </summary>
     Private Sub RenameFile(FileTmp As String, FileOut As String)
         Try
@@ -173,6 +180,7 @@ Public Class ZipProgress
 
             Catch ex2 As Exception
                 MyLog.AddLog(ex2, "Ошибка")
+                RenameFailed = True
             End Try
 
             Try

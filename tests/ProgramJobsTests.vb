@@ -154,6 +154,22 @@ Public Class ProgramJobsTests
     End Sub
 
     <Fact>
+    Public Sub Unpack_AZipWrittenAsAStreamIsUnpackedWhole_AndItsShortFirstFolderIsTheRootFolder()
+        ' Written to a pipe, the zip gives its sizes only after each file's data.
+        Dim zip As String = Path.Combine(Data.Folder, "stream.zip")
+        Dim info As New ProcessStartInfo("python3", "-c ""import sys,zipfile; z=zipfile.ZipFile(sys.stdout.buffer, 'w', zipfile.ZIP_DEFLATED); z.writestr('db/', ''); z.writestr('db/big.txt', 'x' * 100000); z.close()""") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p As Process = Process.Start(info), file As FileStream = IO.File.Create(zip)
+            p.StandardOutput.BaseStream.CopyTo(file)
+        End Using
+        Using progress As New ZipProgress
+            Assert.True(progress.ExtractArchive(zip, Path.Combine(Data.Folder, "out")))
+        End Using
+        Assert.Equal(New String("x"c, 100000), File.ReadAllText(Path.Combine(Data.Folder, "out", "db", "big.txt")))
+        Assert.Equal("db", ZipProgress.GetRootFolder(zip))
+    End Sub
+
+    <Fact>
     Public Sub FileNames_ResolveFolderProgramFolderVariablesIPFolderAndLastByName()
         Assert.Equal("/apps/x.exe", Setup.GetFileName("/apps/", ".\x.exe"))
         Assert.Equal(Application.StartupPath & "\x.exe", Setup.GetFileName("", "~\x.exe"))
