@@ -13,7 +13,7 @@ Public Class ZipProgressWeb
         Dim ret As Boolean = False
         Try
             Dim dirfile As String = IO.Path.GetDirectoryName(FileName)
-            If Not IO.Directory.Exists(dirfile) Then
+            If dirfile <> "" AndAlso Not IO.Directory.Exists(dirfile) Then
                 IO.Directory.CreateDirectory(dirfile)
             End If
             ' Errors from the downloader or from creating the folder are shown in a message box,
@@ -34,8 +34,9 @@ Public Class ZipProgressWeb
 
         'Set Progress Bar Maximum To Size Of File
         ProgBar.Value = 0
-        ' Convert.ToInt32 throws OverflowException for sizes above Int32.MaxValue (about 2 GB).
-        ProgBar.Maximum = Convert.ToInt32(iFileSize)
+        ' Convert.ToInt32 throws OverflowException for sizes above Int32.MaxValue (about 2 GB). A
+        ' server that sends no length gives -1, taken as 0.
+        ProgBar.Maximum = Convert.ToInt32(Math.Max(iFileSize, 0))
 
     End Sub
     Private Sub _Downloader_FileDownloadComplete() Handles _Downloader.FileDownloadComplete
@@ -53,7 +54,7 @@ Public Class ZipProgressWeb
 
         ' Value must stay within 0..Maximum, or the progress bar throws
         ' ArgumentOutOfRangeException.
-        ProgBar.Value = Convert.ToInt32(iNewProgress)
+        ProgBar.Value = Convert.ToInt32(Math.Min(iNewProgress, ProgBar.Maximum))
         lblProgress.Text = WebFileDownloader.FormatFileSize(iNewProgress) & " of " & WebFileDownloader.FormatFileSize(ProgBar.Maximum) & " downloaded"
         ' DoEvents lets the bar and label repaint between progress events. It also handles other
         ' input, so the form can be used or closed meanwhile.

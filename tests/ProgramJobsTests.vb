@@ -137,6 +137,42 @@ Public Class ProgramJobsTests
         Assert.NotNull(failed)
     End Sub
 
+    ''' <summary>Serves Body to each request on a free loopback port until the listener it gives is stopped.</summary>
+    Private Shared Function Serve(ByVal Body As Byte(), Optional ByVal Chunked As Boolean = False) As Net.HttpListener
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:" & CType(probe.LocalEndpoint, Net.IPEndPoint).Port & "/")
+        probe.Stop()
+        listener.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                     Try
+                                         Do
+                                             Dim context As Net.HttpListenerContext = listener.GetContext()
+                                             Try
+                                                 context.Response.SendChunked = Chunked
+                                                 If Not Chunked Then context.Response.ContentLength64 = Body.Length
+                                                 context.Response.OutputStream.Write(Body, 0, Body.Length)
+                                                 context.Response.Close()
+                                             Catch ' the client went away
+                                             End Try
+                                         Loop
+                                     Catch ' stopped
+                                     End Try
+                                 End Sub)
+        Return listener
+    End Function
+
+    <Fact>
+    Public Sub Download_FromAServerThatSendsNoLength_IsWrittenWhole()
+        Dim body As Byte() = File.ReadAllBytes(Path.Combine(Data.Folder, "Distrib", "0014_Справочник.zip"))
+        Dim target As String = Path.Combine(Data.Folder, "web", "0014.zip")
+        Dim listener As Net.HttpListener = Serve(body, True)
+        Assert.True(Setup.DownloadFile(listener.Prefixes.First & "0014.zip", target))
+        listener.Stop()
+        Assert.Equal(body, File.ReadAllBytes(target))
+    End Sub
+
     <Fact>
     Public Sub CatalogUpdate_TheUnpackedSettingsFileKeepsTheUsersFavourites()
         Dim source As String = Path.Combine(Data.Folder, "catalog")
