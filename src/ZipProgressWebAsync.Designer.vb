@@ -47,6 +47,7 @@ Partial Class ZipProgressWebAsync
         'BackgroundWorker1
         '
         Me.BackgroundWorker1.WorkerReportsProgress = True
+        Me.BackgroundWorker1.WorkerSupportsCancellation = True
         '
         'ZipProgressWebAsync
         '

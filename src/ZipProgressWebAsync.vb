@@ -9,10 +9,10 @@ Public Class ZipProgressWebAsync
     Public Function LoadUrlFile(ByVal Url As String, ByVal FileName As String) As Boolean
         Dim ret As Boolean = False
         Try
-            ' FileName must contain a folder. That folder is created if missing, so FileStream can
+            ' The folder of FileName, if it names one, is created if missing, so FileStream can
             ' create the file in it.
             Dim dirfile As String = IO.Path.GetDirectoryName(FileName)
-            If Not IO.Directory.Exists(dirfile) Then
+            If dirfile <> "" AndAlso Not IO.Directory.Exists(dirfile) Then
                 IO.Directory.CreateDirectory(dirfile)
             End If
             ' The Object array order {Url, FileName} must match the indexes read in DoWork.
@@ -40,9 +40,10 @@ Public Class ZipProgressWebAsync
             Me.lblProgress.Text = "Загрузка файла отменена!"
         ElseIf e.Error IsNot Nothing Then
             Me.lblProgress.Text = "Ошибка при загрузке файла!"
-        End If
-        If e.Result = "OK" Then
+        ElseIf e.Result = "OK" Then
             Me.lblProgress.Text = "Загрузка файла завершена успешно!"
+        Else
+            Me.lblProgress.Text = "Ошибка при загрузке файла! " & e.Result
         End If
     End Sub
 
@@ -60,10 +61,10 @@ Public Class ZipProgressWebAsync
             Dim myHttpWebRequest As HttpWebRequest = DirectCast(WebRequest.Create(uri), HttpWebRequest)
             'The response object of WebRequest is assigned to a WebResponse variable.
             Dim myHttpWebResponse As HttpWebResponse = DirectCast(myHttpWebRequest.GetResponse(), HttpWebResponse)
-            ' Only the headers are needed here. The body is fetched again through WebClient below.
-            myHttpWebResponse.Close()
             'Find the data size from the headers.
             Dim completeFileSize As Long = myHttpWebResponse.ContentLength
+            ' Only the headers are needed here. The body is fetched again through WebClient below.
+            myHttpWebResponse.Close()
             Dim totalDataRead As Long = 0
 
             Using client As New WebClient()
@@ -74,6 +75,10 @@ Public Class ZipProgressWebAsync
                         Dim b As Byte() = New Byte(81919) {}
 
                         Do
+                            If BackgroundWorker1.CancellationPending Then
+                                e.Cancel = True
+                                Return
+                            End If
                             bytesRead = stream.Read(b, 0, b.Length)
                             writeStream.Write(b, 0, bytesRead)
                             ' The final Read returns 0, writing nothing, and that ends the loop.

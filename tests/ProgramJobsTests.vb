@@ -174,6 +174,32 @@ Public Class ProgramJobsTests
     End Sub
 
     <Fact>
+    Public Sub DownloadInBackground_CompletesOrTellsOfItsFailureOrCancellationOnItsLabel()
+        Dim body As Byte() = File.ReadAllBytes(Path.Combine(Data.Folder, "Distrib", "0014_Справочник.zip"))
+        Dim listener As Net.HttpListener = Serve(body)
+        Dim url As String = listener.Prefixes.First & "0014.zip"
+        Dim target As String = Path.Combine(Data.Folder, "web", "0014.zip")
+        Dim download = Function(cancel As Boolean) As String
+                           Using form As New ZipProgressWebAsync
+                               form.Show()
+                               form.LoadUrlFile(url, target)
+                               If cancel Then form.StopProcess()
+                               Dim until As Date = Now.AddSeconds(20)
+                               Do While form.BackgroundWorker1.IsBusy AndAlso Now < until
+                                   Application.DoEvents()
+                               Loop
+                               Application.DoEvents()
+                               Return form.lblProgress.Text
+                           End Using
+                       End Function
+        Assert.Equal("Загрузка файла завершена успешно!", download(False))
+        Assert.Equal(body, File.ReadAllBytes(target))
+        Assert.Equal("Загрузка файла отменена!", download(True))
+        listener.Stop()
+        Assert.StartsWith("Ошибка при загрузке файла!", download(False))
+    End Sub
+
+    <Fact>
     Public Sub CatalogUpdate_TheUnpackedSettingsFileKeepsTheUsersFavourites()
         Dim source As String = Path.Combine(Data.Folder, "catalog")
         Data.MakeDatabase(Path.Combine(source, "App_Data", "Setting_LeaderSoft_35.mdb"))
