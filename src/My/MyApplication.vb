@@ -57,9 +57,10 @@ Namespace My
                     formSplashScreen.PrintStatusInfo("Проверка новой версии ...")
                     If galdelix.Win.Setup.File_Exe <> file_Upd Then
                         ' Cancelling startup stops this instance from showing its main form, and
-                        ' the newer executable starts with the same arguments.
+                        ' the newer executable starts with the same arguments, those with spaces
+                        ' quoted.
                         e.Cancel = True
-                        Dim args = String.Join(" ", My.Application.CommandLineArgs)
+                        Dim args = String.Join(" ", My.Application.CommandLineArgs.Select(Function(a) If(a.Contains(" "), """" & a & """", a)))
                         System.Windows.Forms.Application.Exit()
                         Process.Start(file_Upd, args)
                         MyLog.AddLog(TraceEventType.Information, "Перезагрузка интерфейса. MyApplication_Startup()", "Загружен файл:" & file_Upd)
