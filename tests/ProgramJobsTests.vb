@@ -164,6 +164,68 @@ Public Class ProgramJobsTests
         Assert.NotNull(failed)
     End Sub
 
+    ''' <summary>Serves Body to each request on a free loopback port until the listener it gives is stopped.</summary>
+    Private Shared Function Serve(ByVal Body As Byte(), Optional ByVal Chunked As Boolean = False) As Net.HttpListener
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:" & CType(probe.LocalEndpoint, Net.IPEndPoint).Port & "/")
+        probe.Stop()
+        listener.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                     Try
+                                         Do
+                                             Dim context As Net.HttpListenerContext = listener.GetContext()
+                                             Try
+                                                 context.Response.SendChunked = Chunked
+                                                 If Not Chunked Then context.Response.ContentLength64 = Body.Length
+                                                 context.Response.OutputStream.Write(Body, 0, Body.Length)
+                                                 context.Response.Close()
+                                             Catch ' the client went away
+                                             End Try
+                                         Loop
+                                     Catch ' stopped
+                                     End Try
+                                 End Sub)
+        Return listener
+    End Function
+
+    <Fact>
+    Public Sub Download_FromAServerThatSendsNoLength_IsWrittenWhole()
+        Dim body As Byte() = File.ReadAllBytes(Path.Combine(Data.Folder, "Distrib", "0014_Справочник.zip"))
+        Dim target As String = Path.Combine(Data.Folder, "web", "0014.zip")
+        Dim listener As Net.HttpListener = Serve(body, True)
+        Assert.True(Setup.DownloadFile(listener.Prefixes.First & "0014.zip", target))
+        listener.Stop()
+        Assert.Equal(body, File.ReadAllBytes(target))
+    End Sub
+
+    <Fact>
+    Public Sub DownloadInBackground_CompletesOrTellsOfItsFailureOrCancellationOnItsLabel()
+        Dim body As Byte() = File.ReadAllBytes(Path.Combine(Data.Folder, "Distrib", "0014_Справочник.zip"))
+        Dim listener As Net.HttpListener = Serve(body)
+        Dim url As String = listener.Prefixes.First & "0014.zip"
+        Dim target As String = Path.Combine(Data.Folder, "web", "0014.zip")
+        Dim download = Function(cancel As Boolean) As String
+                           Using form As New ZipProgressWebAsync
+                               form.Show()
+                               form.LoadUrlFile(url, target)
+                               If cancel Then form.StopProcess()
+                               Dim until As Date = Now.AddSeconds(20)
+                               Do While form.BackgroundWorker1.IsBusy AndAlso Now < until
+                                   Application.DoEvents()
+                               Loop
+                               Application.DoEvents()
+                               Return form.lblProgress.Text
+                           End Using
+                       End Function
+        Assert.Equal("Загрузка файла завершена успешно!", download(False))
+        Assert.Equal(body, File.ReadAllBytes(target))
+        Assert.Equal("Загрузка файла отменена!", download(True))
+        listener.Stop()
+        Assert.StartsWith("Ошибка при загрузке файла!", download(False))
+    End Sub
+
     <Fact>
     Public Sub CatalogUpdate_TheUnpackedSettingsFileKeepsTheUsersFavourites()
         Dim source As String = Path.Combine(Data.Folder, "catalog")
@@ -178,6 +240,22 @@ Public Class ProgramJobsTests
             Assert.True(progress.ExtractArchive(zip, Setup.GetPathApplication("")))
         End Using
         Assert.Equal({14}, TestData.FavoriteIDs)
+    End Sub
+
+    <Fact>
+    Public Sub Unpack_AZipWrittenAsAStreamIsUnpackedWhole_AndItsShortFirstFolderIsTheRootFolder()
+        ' Written to a pipe, the zip gives its sizes only after each file's data.
+        Dim zip As String = Path.Combine(Data.Folder, "stream.zip")
+        Dim info As New ProcessStartInfo("python3", "-c ""import sys,zipfile; z=zipfile.ZipFile(sys.stdout.buffer, 'w', zipfile.ZIP_DEFLATED); z.writestr('db/', ''); z.writestr('db/big.txt', 'x' * 100000); z.close()""") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p As Process = Process.Start(info), file As FileStream = IO.File.Create(zip)
+            p.StandardOutput.BaseStream.CopyTo(file)
+        End Using
+        Using progress As New ZipProgress
+            Assert.True(progress.ExtractArchive(zip, Path.Combine(Data.Folder, "out")))
+        End Using
+        Assert.Equal(New String("x"c, 100000), File.ReadAllText(Path.Combine(Data.Folder, "out", "db", "big.txt")))
+        Assert.Equal("db", ZipProgress.GetRootFolder(zip))
     End Sub
 
     <Fact>
