@@ -171,6 +171,9 @@ Public Class CatalogJobsTests
         For Each name As String In {"Установить Блокнот.exe", "Установить Блокнот.exe.config", "Библиотека.dll"}
             File.WriteAllText(Path.Combine(source, name), name)
         Next
+        ' A Setting folder, which the installer leaves out.
+        Directory.CreateDirectory(Path.Combine(source, "Setting"))
+        File.WriteAllText(Path.Combine(source, "Setting", "Старые.txt"), "")
         Dim target As String = Path.Combine(Data.Folder, "user", "Каталог")
         WithInstallZips({"0013_Блокнот.zip", "0099_Нет.zip"},
                         Sub()

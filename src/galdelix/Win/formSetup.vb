@@ -164,12 +164,13 @@ Public NotInheritable Class formSetup
             For Each FileIN As String In My.Computer.FileSystem.GetFiles(FolderIN, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                 Dim sFileAndPath As String = FileIN.ToLower
                 ' Exclusions are tested against the lower-cased full path, so the patterns must
-                ' stay lower-case.
+                ' stay lower-case. The folders NoFolders names in FolderIN are left out whole.
                 If Not sFileAndPath Like "*.vshost.*" And
                   Not sFileAndPath Like "*\установить*.xml" And
                   Not sFileAndPath Like "*.pdb" And
                   Not sFileAndPath Like "*.tmp" And
-                  Not sFileAndPath Like "*\set.bat" Then
+                  Not sFileAndPath Like "*\set.bat" And
+                  Not NoFolders.Any(Function(sFolder) sFileAndPath.StartsWith(IO.Path.Combine(FolderIN, sFolder).ToLower & IO.Path.DirectorySeparatorChar)) Then
                     ' A file that fails to copy is skipped silently, and the remaining files are
                     ' still processed.
                     Try
