@@ -127,11 +127,13 @@ Public NotInheritable Class formSetup
         Try
             Dim sFolderIN As String = System.IO.Path.GetDirectoryName(Setup.File_Exe)
 
-            Dim sFolderOUT As String = FolderOUT.Text
+            ' The worker calls this method, so the folder label is read on the form's thread.
+            Dim sFolderOUT As String = CStr(FolderOUT.Invoke(New Func(Of String)(Function() FolderOUT.Text)))
             ' Copying happens only when the target differs from the installer folder, ignoring
-            ' case. Otherwise Nothing is returned and nothing is launched afterwards.
+            ' case. Otherwise, or when the copy fails, Nothing is returned and nothing is launched
+            ' afterwards.
             If Not String.Equals(sFolderIN, sFolderOUT, StringComparison.CurrentCultureIgnoreCase) Then
-                CatalogCopyFolder(sFolderIN, sFolderOUT, {"Setting"})
+                If CatalogCopyFolder(sFolderIN, sFolderOUT, {"Setting"}) <> CStr(True) Then Return Nothing
                 Dim h As New Hashtable
                 h("in") = sFolderIN
                 h("out") = sFolderOUT
@@ -160,6 +162,7 @@ Public NotInheritable Class formSetup
             Next
 
             Dim sSettingFile As String = IO.Path.GetFileName(FillCombobox.GetFirstFileSetting)
+            Dim sErrors As String = ""
 
             For Each FileIN As String In My.Computer.FileSystem.GetFiles(FolderIN, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                 Dim sFileAndPath As String = FileIN.ToLower
@@ -171,8 +174,8 @@ Public NotInheritable Class formSetup
                   Not sFileAndPath Like "*.tmp" And
                   Not sFileAndPath Like "*\set.bat" And
                   Not NoFolders.Any(Function(sFolder) sFileAndPath.StartsWith(IO.Path.Combine(FolderIN, sFolder).ToLower & IO.Path.DirectorySeparatorChar)) Then
-                    ' A file that fails to copy is skipped silently, and the remaining files are
-                    ' still processed.
+                    ' A file that fails to copy is noted, and the remaining files are still
+                    ' processed.
                     Try
                         Dim FileOUTFld As String = System.IO.Path.GetDirectoryName(FileIN)
                         ' This maps the subfolder onto the target. For example, FolderIN "C:\Tmp"
@@ -204,12 +207,18 @@ Public NotInheritable Class formSetup
                         End If
 
                     Catch ex As Exception
+                        sErrors &= FileIN & ": " & ex.Message & vbCrLf
                     End Try
 
                 End If
             Next
 
 
+            If sErrors <> "" Then
+                ' The worker calls this method, so the message is shown on the form's thread.
+                Invoke(New Action(Sub() MsgBox(sErrors, MsgBoxStyle.Critical, "Setup.CatalogCopyFolder")))
+                Return CStr(False)
+            End If
             ' Returns the strings "True" or "False", not a Boolean.
             Return CStr(True)
         Catch ex As Exception
@@ -247,13 +256,13 @@ Public NotInheritable Class formSetup
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         MyEnabled(True)
-        ' ListFolders is Nothing when the folders are the same or copying threw. In that case the
+        ' ListFolders is Nothing when the folders are the same or copying failed. In that case the
         ' form stays open with its controls re-enabled.
         If Not ListFolders Is Nothing Then
             Dim Params As String = String.Join(" ", My.Application.CommandLineArgs)
 
-            ' Starts the last executable by name found in the target folder.
-            Dim Fil As String = IO.Path.Combine(FolderOUT.Text, Setup.GetLastFile(FolderOUT.Text, "ByName", "*.exe"))
+            ' Starts the last executable by name found in the folder the catalog was copied to.
+            Dim Fil As String = IO.Path.Combine(ListFolders("out"), Setup.GetLastFile(ListFolders("out"), "ByName", "*.exe"))
             Me.WindowState = FormWindowState.Minimized
             ' A program ID is passed only when the installer itself got no arguments. In every
             ' other case the child starts with none.
