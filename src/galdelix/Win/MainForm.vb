@@ -238,11 +238,11 @@ Partial Public Class MainForm
             End If
             Try
                 Dim newName As String = Replace(System.IO.Path.GetFileNameWithoutExtension(nameFile), " ", "_")
-                ' The name is split on "_" and the first part must be numeric, e.g.
-                ' "15_Editor.zip" gives ID 15. A name without "_" yields one element, so
-                ' arr_name(0) always exists. Files with a non-numeric prefix stay in the install
-                ' folder.
-                arr_name = Split(System.IO.Path.GetFileNameWithoutExtension(nameFile), "_")
+                ' The name, its spaces read as "_", is split on "_" and the first part must be
+                ' numeric, e.g. "15_Editor.zip" or "15 Editor.zip" gives ID 15. A name without "_"
+                ' yields one element, so arr_name(0) always exists. Files with a non-numeric prefix
+                ' stay in the install folder.
+                arr_name = Split(newName, "_")
                 Dim FileTextOK As String
                 Dim FileTextError As String
                 ErrorFile = System.IO.Path.GetDirectoryName(nameFile) & "\Error\" & System.IO.Path.GetFileName(nameFile)  'сохраняем файлы в папку
