@@ -426,9 +426,9 @@ Partial Public Class MainForm
 
             ' The exe to restart is chosen by Setup.GetLastFile in the folder of Setup.File_Exe.
             ' My.Application.CommandLineArgs excludes the exe path, so only the original switches
-            ' are passed on.
+            ' are passed on, those with spaces quoted.
             Dim fileExe As String = System.IO.Path.GetDirectoryName(Setup.File_Exe) & "\" & Setup.GetLastFile("", "ByName", "*.exe")
-            Dim strArgs As String = String.Join(" ", My.Application.CommandLineArgs)
+            Dim strArgs As String = String.Join(" ", My.Application.CommandLineArgs.Select(Function(a) If(a.Contains(" "), """" & a & """", a)))
             System.Diagnostics.Process.Start(fileExe, strArgs)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Администратор")
@@ -438,7 +438,7 @@ Partial Public Class MainForm
     Private Sub Update_Reload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Update_Reload.Click
         Application.Exit()
         Dim fileExe As String = System.IO.Path.GetDirectoryName(Setup.File_Exe) & "\" & Setup.GetLastFile("", "ByName", "*.exe")
-        Dim strArgs As String = String.Join(" ", My.Application.CommandLineArgs)
+        Dim strArgs As String = String.Join(" ", My.Application.CommandLineArgs.Select(Function(a) If(a.Contains(" "), """" & a & """", a)))
         System.Diagnostics.Process.Start(fileExe, strArgs)
     End Sub
 
