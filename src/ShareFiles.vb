@@ -149,8 +149,8 @@ Public Class ShareFiles
         ' reaches this method.
         For Each MyRow As DataSetArc.Program_ParametersRow In tblParams
             ' The folder match ignores case, and the first matching row wins. Its password is also
-            ' kept in Password for the "..." button.
-            If MyRow.Parameter = "FolderAccess" AndAlso StrComp(MyRow.ParameterValue, Folder, CompareMethod.Text) = 0 Then
+            ' kept in Password for the "..." button. Only the part before any ";" is the folder.
+            If MyRow.Parameter = "FolderAccess" AndAlso StrComp(Split(MyRow.ParameterValue, ";")(0), Folder, CompareMethod.Text) = 0 Then
                 Password = MyRow.DefaultPWD
                 PasswordMDW.Text = MyRow.DefaultPWD
                 'Файлы MDB

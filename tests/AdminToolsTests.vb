@@ -176,6 +176,17 @@ Public Class AdminToolsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ShareFiles_AccessTab_AppliesTheDefaultsOfAFolderRowWithMoreParts()
+        Folder("Access", "Склад.mdb|2020-01-01")
+        Data.Query("UPDATE [Program Parameters] SET ParameterValue = ParameterValue || ';Склад', DefaultPWD = 'pwd' WHERE Parameter = 'FolderAccess'")
+        Using frm As New ShareFiles
+            TestData.Answering(Sub() frm.Show())
+            frm.TabControl1.SelectedIndex = 1
+            Assert.Equal({"Admin", "pwd"}, {frm.UserName.Text, frm.PasswordMDW.Text})
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Runs Callback in a new domain whose registry is in the test's folder, as its home is (TestData):
     ''' Mono reads MONO_REGISTRY_PATH when a domain first uses the registry (this one already has).
