@@ -230,12 +230,12 @@ Public Class ShareFiles
         TabControl1.SelectedIndex = 0
         ' The path must be UNC with the host written as server.domain. For example,
         ' "\\FS1.CORP\db\a.mdb" gives Server "FS1" and Domen "CORP". This is the reverse of the
-        ' domain\server order in the Servers rows.
+        ' domain\server order in the Servers rows. A host without a domain keeps the chosen Domen.
         If FileMDB.Text.Length > 2 AndAlso FileMDB.Text.Substring(1, 1) = "\" Then
             Dim strArr() As String = Split(FileMDB.Text.Substring(2), "\")
             Dim strDomen() As String = Split(strArr(0), ".")
             Server.Text = strDomen(0)
-            Domen.Text = strDomen(1)
+            If strDomen.Length > 1 Then Domen.Text = strDomen(1)
             TypeFiles(Domen.Text, Server.Text)
         End If
     End Sub

@@ -187,6 +187,20 @@ Public Class AdminToolsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ShareFiles_DoubleClickOnAFolderOfAPlainServerName_ListsThatServersOpenFiles()
+        File.WriteAllLines(Path.Combine(Folder("LanmanServer"), "fs2.txt"), {"file|\\fs2\db\Склад.mdb|ivanov"})
+        Data.Query("UPDATE [Program Parameters] SET ParameterValue = '\\fs2\db' WHERE Parameter = 'FolderAccess'")
+        Using frm As New ShareFiles
+            frm.Show()
+            frm.TabControl1.SelectedIndex = 1
+            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.Controls.Find("Result1", True)(0), {EventArgs.Empty})
+            Assert.Equal({"WORKGROUP", "fs2"}, {frm.Domen.Text, frm.Server.Text})
+            Dim rows As ListView = frm.Controls.Find("Result", True)(0)
+            Assert.Equal({"\\fs2\db\Склад.mdb"}, rows.Items.Cast(Of ListViewItem).Select(Function(item) item.Text))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Runs Callback in a new domain whose registry is in the test's folder, as its home is (TestData):
     ''' Mono reads MONO_REGISTRY_PATH when a domain first uses the registry (this one already has).
