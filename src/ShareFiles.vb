@@ -65,6 +65,7 @@ Public Class ShareFiles
                     End Try
                 Next
             End If
+            newEntry.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Администратор")
         End Try
@@ -96,6 +97,7 @@ Public Class ShareFiles
                     Result.Items.Add(New ListViewItem(sArr, 0, Result.ForeColor, Color.White, Result.Font))
                 Next
             End If
+            newEntry.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Администратор")
         End Try

@@ -5,7 +5,7 @@
 ' split by "|": "file|<path>|<user>" is an open file, "session|<name>|<user>|<computer>" a
 ' session. Without that file the server has nothing open. stubs/openfiles.exe takes lines away.
 Public Class DirectoryEntry
-    Implements ActiveDs.IADsFileServiceOperations
+    Implements ActiveDs.IADsFileServiceOperations, IDisposable
 
     Private ReadOnly Lines As String()()
 
@@ -21,6 +21,10 @@ Public Class DirectoryEntry
             Return Me
         End Get
     End Property
+
+    ''' <summary>Releases the entry: the stand-in holds no more than the lines it read.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+    End Sub
 
     Private Function Resources() As ActiveDs.IADsCollection Implements ActiveDs.IADsFileServiceOperations.Resources
         Return New Items With {.Lines = Lines.Where(Function(fields) fields(0) = "file")}
