@@ -110,13 +110,14 @@ Public Class RegDLL
                     Dim RegKey1 As RegistryKey = Registry.ClassesRoot.OpenSubKey(strSave, True)
                     ' The backup copy is made only when no "_OLD" key exists yet, so repeated runs
                     ' keep the first saved copy instead of overwriting it.
-                    If RegKey1 Is Nothing Then RegistryUtilities.CopyKey(Registry.ClassesRoot, s, strSave)
+                    Dim Saved As Boolean = True
+                    If RegKey1 Is Nothing Then Saved = RegistryUtilities.CopyKey(Registry.ClassesRoot, s, strSave) Else RegKey1.Close()
                     Dim RegKey2 As RegistryKey = Registry.ClassesRoot.OpenSubKey(s, True)
                     If RegKey2 IsNot Nothing Then
                         RegKey2.Close()
-                        ' The original key tree is deleted only after the backup step, and only
+                        ' The original key tree is deleted only once its backup exists, and only
                         ' for rows whose HKEY is HKEY_CLASSES_ROOT.
-                        Registry.ClassesRoot.DeleteSubKeyTree(s)
+                        If Saved Then Registry.ClassesRoot.DeleteSubKeyTree(s)
                     End If
                 End If
             End If

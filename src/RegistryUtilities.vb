@@ -4,7 +4,8 @@ Imports System.text.RegularExpressions
 
 Public Class RegistryUtilities
     ''' <summary>
-    ''' A rename is a copy followed by deleting the old tree, so both keys exist until the delete.
+    ''' A rename is a copy followed by deleting the old tree, so both keys exist until the delete;
+    ''' a copy that fails leaves the old tree in place.
     ''' </summary>
     Public Shared Function RenameSubKey( _
         ByVal parentKey As RegistryKey, _
@@ -12,7 +13,7 @@ Public Class RegistryUtilities
         ByVal newSubKeyName As String) As Boolean
 
         Try
-            CopyKey(parentKey, subKeyName, newSubKeyName)
+            If Not CopyKey(parentKey, subKeyName, newSubKeyName) Then Return False
             parentKey.DeleteSubKeyTree(subKeyName)
             Return True
         Catch ex As Exception
@@ -29,10 +30,9 @@ Public Class RegistryUtilities
         Try
             ' parentKey must be opened writable. CreateSubKey opens an existing key, so copying
             ' onto one merges: same-named values are overwritten and others kept.
-            Dim destinationKey As RegistryKey = parentKey.CreateSubKey(newKeyName)
-            Dim sourceKey As RegistryKey = parentKey.OpenSubKey(keyNameToCopy)
-            RecurseCopyKey(sourceKey, destinationKey)
-            Return True
+            Using destinationKey As RegistryKey = parentKey.CreateSubKey(newKeyName), sourceKey As RegistryKey = parentKey.OpenSubKey(keyNameToCopy)
+                Return RecurseCopyKey(sourceKey, destinationKey)
+            End Using
         Catch ex As Exception
 
             MsgBox(ex.Message)
@@ -40,10 +40,11 @@ Public Class RegistryUtilities
         End Try
     End Function
 
-    Public Shared Sub RecurseCopyKey( _
+    Public Shared Function RecurseCopyKey( _
         ByVal sourceKey As RegistryKey, _
-        ByVal destinationKey As RegistryKey)
+        ByVal destinationKey As RegistryKey) As Boolean
 
+        RecurseCopyKey = True
         Try
             ' Copy all the values from source to destination
 
@@ -59,14 +60,15 @@ Public Class RegistryUtilities
 
             ' Copy (recurse) all subkeys
             For Each sourceSubKeyName As String In sourceKey.GetSubKeyNames()
-                Dim sourceSubKey As RegistryKey = sourceKey.OpenSubKey(sourceSubKeyName)
-                Dim destSubKey As RegistryKey = destinationKey.CreateSubKey(sourceSubKeyName)
-                ' Each level catches its own errors, so a failing subkey is reported and its
-                ' siblings are still copied.
-                RecurseCopyKey(sourceSubKey, destSubKey)
+                Using sourceSubKey As RegistryKey = sourceKey.OpenSubKey(sourceSubKeyName), destSubKey As RegistryKey = destinationKey.CreateSubKey(sourceSubKeyName)
+                    ' Each level catches its own errors, so a failing subkey is reported and its
+                    ' siblings are still copied; the copy as a whole then gives False.
+                    If Not RecurseCopyKey(sourceSubKey, destSubKey) Then RecurseCopyKey = False
+                End Using
             Next
         Catch exception As Exception
             MsgBox(exception.Message)
+            Return False
         End Try
-    End Sub
+    End Function
 End Class

@@ -224,6 +224,23 @@ Public Class AdminToolsTests
     End Sub
 
     <Fact>
+    Public Sub RegistryUtilities_ACopyThatFailsPartwayGivesFalse_AndTheRenameKeepsTheKey()
+        InRegistryDomain(AddressOf RenameOntoAVolatileKey)
+    End Sub
+
+    Private Shared Sub RenameOntoAVolatileKey()
+        ' A lasting subkey cannot be made under a volatile key, so the copy of CLSID fails.
+        Registry.ClassesRoot.CreateSubKey("Lib\CLSID").SetValue("", "{lib}")
+        Registry.ClassesRoot.CreateSubKey("Lib_OLD", RegistryKeyPermissionCheck.Default, RegistryOptions.Volatile).Close()
+        Dim renamed As Boolean = True
+        Assert.Single(TestData.Answering(Sub() renamed = RegistryUtilities.RenameSubKey(Registry.ClassesRoot, "Lib", "Lib_OLD")))
+        Assert.False(renamed)
+        Assert.Equal("{lib}", Registry.ClassesRoot.OpenSubKey("Lib\CLSID").GetValue(""))
+        Assert.Single(TestData.Answering(Sub() renamed = RegistryUtilities.CopyKey(Registry.ClassesRoot, "Missing", "Missing_OLD")))
+        Assert.False(renamed)
+    End Sub
+
+    <Fact>
     Public Sub RegDLL_MacrosSettingGoesUnderTheInstalledAccessVersion()
         InRegistryDomain(AddressOf SetMacros)
     End Sub
