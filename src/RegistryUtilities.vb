@@ -49,9 +49,9 @@ Public Class RegistryUtilities
             ' Copy all the values from source to destination
 
             For Each valueName As String In sourceKey.GetValueNames()
-                ' For ExpandString values, GetValue returns the text with variables already
-                ' expanded, and that text is what gets written.
-                Dim objValue As Object = sourceKey.GetValue(valueName)
+                ' ExpandString values are read unexpanded, so their variables are written as they
+                ' are.
+                Dim objValue As Object = sourceKey.GetValue(valueName, Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames)
                 Dim valKind As RegistryValueKind = sourceKey.GetValueKind(valueName)
                 ' Passing the kind keeps the original type, such as DWord or MultiString, instead
                 ' of letting SetValue infer one.

@@ -265,6 +265,7 @@ Public Class AdminToolsTests
     Private Shared Sub ReRegisterTwice()
         My.Settings.DatabaseName = AppDomain.CurrentDomain.GetData("Database")
         galdelix.Win.Roles.IsAdmin = True
+        Registry.ClassesRoot.CreateSubKey("MSComctlLib.ListViewCtrl\InprocServer32").SetValue("", "%SystemRoot%\mscomctl.ocx", RegistryValueKind.ExpandString)
         Using frm As New RegDLL
             frm.Show()
             frm.TabControl1.SelectedIndex = 1
@@ -275,6 +276,7 @@ Public Class AdminToolsTests
             Next
         End Using
         Assert.Equal("{first}", Registry.ClassesRoot.OpenSubKey("MSComctlLib.ListViewCtrl_OLD\CLSID").GetValue(""))
+        Assert.Equal("%SystemRoot%\mscomctl.ocx", Registry.ClassesRoot.OpenSubKey("MSComctlLib.ListViewCtrl_OLD\InprocServer32").GetValue("", Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
