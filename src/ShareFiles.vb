@@ -65,6 +65,7 @@ Public Class ShareFiles
                     End Try
                 Next
             End If
+            newEntry.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Администратор")
         End Try
@@ -96,6 +97,7 @@ Public Class ShareFiles
                     Result.Items.Add(New ListViewItem(sArr, 0, Result.ForeColor, Color.White, Result.Font))
                 Next
             End If
+            newEntry.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Администратор")
         End Try
@@ -149,8 +151,8 @@ Public Class ShareFiles
         ' reaches this method.
         For Each MyRow As DataSetArc.Program_ParametersRow In tblParams
             ' The folder match ignores case, and the first matching row wins. Its password is also
-            ' kept in Password for the "..." button.
-            If MyRow.Parameter = "FolderAccess" AndAlso StrComp(MyRow.ParameterValue, Folder, CompareMethod.Text) = 0 Then
+            ' kept in Password for the "..." button. Only the part before any ";" is the folder.
+            If MyRow.Parameter = "FolderAccess" AndAlso StrComp(Split(MyRow.ParameterValue, ";")(0), Folder, CompareMethod.Text) = 0 Then
                 Password = MyRow.DefaultPWD
                 PasswordMDW.Text = MyRow.DefaultPWD
                 'Файлы MDB
@@ -230,12 +232,12 @@ Public Class ShareFiles
         TabControl1.SelectedIndex = 0
         ' The path must be UNC with the host written as server.domain. For example,
         ' "\\FS1.CORP\db\a.mdb" gives Server "FS1" and Domen "CORP". This is the reverse of the
-        ' domain\server order in the Servers rows.
+        ' domain\server order in the Servers rows. A host without a domain keeps the chosen Domen.
         If FileMDB.Text.Length > 2 AndAlso FileMDB.Text.Substring(1, 1) = "\" Then
             Dim strArr() As String = Split(FileMDB.Text.Substring(2), "\")
             Dim strDomen() As String = Split(strArr(0), ".")
             Server.Text = strDomen(0)
-            Domen.Text = strDomen(1)
+            If strDomen.Length > 1 Then Domen.Text = strDomen(1)
             TypeFiles(Domen.Text, Server.Text)
         End If
     End Sub

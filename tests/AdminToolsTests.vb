@@ -176,6 +176,31 @@ Public Class AdminToolsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ShareFiles_AccessTab_AppliesTheDefaultsOfAFolderRowWithMoreParts()
+        Folder("Access", "Склад.mdb|2020-01-01")
+        Data.Query("UPDATE [Program Parameters] SET ParameterValue = ParameterValue || ';Склад', DefaultPWD = 'pwd' WHERE Parameter = 'FolderAccess'")
+        Using frm As New ShareFiles
+            TestData.Answering(Sub() frm.Show())
+            frm.TabControl1.SelectedIndex = 1
+            Assert.Equal({"Admin", "pwd"}, {frm.UserName.Text, frm.PasswordMDW.Text})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ShareFiles_DoubleClickOnAFolderOfAPlainServerName_ListsThatServersOpenFiles()
+        File.WriteAllLines(Path.Combine(Folder("LanmanServer"), "fs2.txt"), {"file|\\fs2\db\Склад.mdb|ivanov"})
+        Data.Query("UPDATE [Program Parameters] SET ParameterValue = '\\fs2\db' WHERE Parameter = 'FolderAccess'")
+        Using frm As New ShareFiles
+            frm.Show()
+            frm.TabControl1.SelectedIndex = 1
+            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.Controls.Find("Result1", True)(0), {EventArgs.Empty})
+            Assert.Equal({"WORKGROUP", "fs2"}, {frm.Domen.Text, frm.Server.Text})
+            Dim rows As ListView = frm.Controls.Find("Result", True)(0)
+            Assert.Equal({"\\fs2\db\Склад.mdb"}, rows.Items.Cast(Of ListViewItem).Select(Function(item) item.Text))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Runs Callback in a new domain whose registry is in the test's folder, as its home is (TestData):
     ''' Mono reads MONO_REGISTRY_PATH when a domain first uses the registry (this one already has).
@@ -196,6 +221,23 @@ Public Class AdminToolsTests
     Public Sub RegDLL_SavesTheClassesRootKeyOnce_AndReRegistersTheLibraryWithRegsvr32()
         InRegistryDomain(AddressOf ReRegisterTwice)
         Assert.Equal({"unregister mscomctl.ocx", "register mscomctl.ocx", "unregister mscomctl.ocx", "register mscomctl.ocx"}, File.ReadAllLines(Path.Combine(Data.Folder, "regsvr32.log")))
+    End Sub
+
+    <Fact>
+    Public Sub RegistryUtilities_ACopyThatFailsPartwayGivesFalse_AndTheRenameKeepsTheKey()
+        InRegistryDomain(AddressOf RenameOntoAVolatileKey)
+    End Sub
+
+    Private Shared Sub RenameOntoAVolatileKey()
+        ' A lasting subkey cannot be made under a volatile key, so the copy of CLSID fails.
+        Registry.ClassesRoot.CreateSubKey("Lib\CLSID").SetValue("", "{lib}")
+        Registry.ClassesRoot.CreateSubKey("Lib_OLD", RegistryKeyPermissionCheck.Default, RegistryOptions.Volatile).Close()
+        Dim renamed As Boolean = True
+        Assert.Single(TestData.Answering(Sub() renamed = RegistryUtilities.RenameSubKey(Registry.ClassesRoot, "Lib", "Lib_OLD")))
+        Assert.False(renamed)
+        Assert.Equal("{lib}", Registry.ClassesRoot.OpenSubKey("Lib\CLSID").GetValue(""))
+        Assert.Single(TestData.Answering(Sub() renamed = RegistryUtilities.CopyKey(Registry.ClassesRoot, "Missing", "Missing_OLD")))
+        Assert.False(renamed)
     End Sub
 
     <Fact>
@@ -223,6 +265,7 @@ Public Class AdminToolsTests
     Private Shared Sub ReRegisterTwice()
         My.Settings.DatabaseName = AppDomain.CurrentDomain.GetData("Database")
         galdelix.Win.Roles.IsAdmin = True
+        Registry.ClassesRoot.CreateSubKey("MSComctlLib.ListViewCtrl\InprocServer32").SetValue("", "%SystemRoot%\mscomctl.ocx", RegistryValueKind.ExpandString)
         Using frm As New RegDLL
             frm.Show()
             frm.TabControl1.SelectedIndex = 1
@@ -233,6 +276,7 @@ Public Class AdminToolsTests
             Next
         End Using
         Assert.Equal("{first}", Registry.ClassesRoot.OpenSubKey("MSComctlLib.ListViewCtrl_OLD\CLSID").GetValue(""))
+        Assert.Equal("%SystemRoot%\mscomctl.ocx", Registry.ClassesRoot.OpenSubKey("MSComctlLib.ListViewCtrl_OLD\InprocServer32").GetValue("", Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
