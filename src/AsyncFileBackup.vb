@@ -277,8 +277,8 @@ Public Class AsyncFileBackup
                                     bytesRead = fsInput.Read(readBuffer, 0, readBuffer.Length)
                                     MaxReadBytes = MaxReadBytes + bytesRead
                                     ' Percent is per source file and restarts for each one, e.g.
-                                    ' 8192 of 16384 bytes gives 50.
-                                    percentComplete = CInt(MaxReadBytes * 100L / fi.Length) 'Процент выполнения
+                                    ' 8192 of 16384 bytes gives 50; an empty file counts as done.
+                                    percentComplete = If(fi.Length > 0, CInt(MaxReadBytes * 100L / fi.Length), 100) 'Процент выполнения
                                     BackgroundWorker1.ReportProgress(percentComplete)
                                     s.Write(readBuffer, 0, bytesRead)
                                     ' A stop only ends the read loop of the current file. The

@@ -32,10 +32,8 @@ Public Class AdminToolsTests
         Return Enumerable.Range(0, Count).Select(Function(h) Format(Now.AddDays(-Days), "yyyy-MM-dd ") & Format(h, "00") & "_00.zip|2020-01-01").ToArray
     End Function
 
-    <Fact>
-    Public Sub Backup_ZipsTheFileWithThePasswordAndPrunesOldArchives()
-        Dim arc As String = Folder("Archive/Main", Day(35, 3).Concat({"left.tmp|2020-01-01"}).ToArray)
-        Data.Query("UPDATE [Program ArcFiles] SET FileName = ?", Data.Database)
+    ''' <summary>Runs the backup as Архивация файлов. Старт does; gives its rows once its form has closed.</summary>
+    Private Shared Function RunBackup() As ListView
         Dim backup As New AsyncFileBackup
         Dim rows As ListView = backup.Controls.Find("Result", True)(0)
         backup.Run(True)
@@ -43,6 +41,14 @@ Public Class AdminToolsTests
         Do Until backup.IsDisposed OrElse Now > until
             Application.DoEvents()
         Loop
+        Return rows
+    End Function
+
+    <Fact>
+    Public Sub Backup_ZipsTheFileWithThePasswordAndPrunesOldArchives()
+        Dim arc As String = Folder("Archive/Main", Day(35, 3).Concat({"left.tmp|2020-01-01"}).ToArray)
+        Data.Query("UPDATE [Program ArcFiles] SET FileName = ?", Data.Database)
+        Dim rows As ListView = RunBackup()
         Assert.Equal("OK", rows.Items(0).SubItems(3).Text)
         Dim zip As String = Path.Combine(arc, Format(File.GetLastWriteTime(Data.Database), "yyyy-MM-dd HH_mm") & ".zip")
         Assert.Equal({Path.GetFileName(zip), "backup_log.txt"}, Directory.GetFiles(arc).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
@@ -54,6 +60,15 @@ Public Class AdminToolsTests
             Assert.Equal(z(0).Size, entry.Length)
         End Using
         Assert.Contains("Status=OK", File.ReadAllText(Path.Combine(arc, "backup_log.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Backup_AnEmptyFileIsZippedAndTheNextEntryToo()
+        Dim empty As String = Path.Combine(Folder("Data", "empty.txt|2020-01-01"), "empty.txt")
+        File.WriteAllText(empty, "")
+        Data.Query("UPDATE [Program ArcFiles] SET FileName = ?", empty)
+        Data.Query("INSERT INTO [Program ArcFiles] (FileName, FolderArc) VALUES (?, ?)", Data.Database, Path.Combine(Data.Folder, "Archive/Second"))
+        Assert.Equal({"OK", "OK"}, RunBackup().Items.Cast(Of ListViewItem).Select(Function(item) item.SubItems(3).Text))
     End Sub
 
     <Fact>
