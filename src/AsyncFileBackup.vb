@@ -228,6 +228,8 @@ Public Class AsyncFileBackup
             'Перебираем файлы для архивации
             For Each RowAll As DataSetArc.Program_ArcFilesRow In AllFiles
                 SubStatus = ""
+                ' Until this entry names its archive, none is named: a failure now deletes nothing.
+                FileZip = ""
                 'Проверяем права доступа
                 'Может использовать только Администратор
                 'Может использовать только group1,group2 пользователей

@@ -72,6 +72,15 @@ Public Class AdminToolsTests
     End Sub
 
     <Fact>
+    Public Sub Backup_AnEntryWhoseFolderCannotBeMadeLeavesTheArchiveBeforeIt()
+        ' The second entry's archive folder would lie inside a file.
+        Data.Query("UPDATE [Program ArcFiles] SET FileName = ?", Data.Database)
+        Data.Query("INSERT INTO [Program ArcFiles] (FileName, FolderArc) VALUES (?, ?)", Data.Database, Path.Combine(Data.Database, "Archive"))
+        RunBackup()
+        Assert.Single(Directory.GetFiles(Path.Combine(Data.Folder, "Archive/Main"), "*.zip"))
+    End Sub
+
+    <Fact>
     Public Sub Pruning_KeepsTheLastMinFilesOfADay_AndLooksNoFurtherThanMaxDaysPlus10()
         ' The form's own settings: MaxDays 10, MinFiles1 5 (today), MinFiles2 2; a day is pruned
         ' from 3 archives.
