@@ -167,9 +167,8 @@ Public Class CopyFolder
 
                     ResultColor = Color.Green
                     ResultText(3) = "Cкопирован вместо " & FileInfo2.LastWriteTime
-                    ' The existing destination file is deleted before AsyncFileCopy.Main is called
-                    ' for it.
-                    IO.File.Delete(File2)
+                    ' The existing destination file is deleted only once its new copy is complete
+                    ' (below), so a failed or cancelled copy leaves it as it was.
                     Cop = True
 
                 Else
@@ -193,7 +192,9 @@ Public Class CopyFolder
                 ' CountCopy only counts copies that returned True.
                 CountCopy = CountCopy + 1
 
-                If AsyncFileCopy.Main(File1, File2) = False Then
+                ' The file is copied under a .tmp name beside the destination and takes its name
+                ' once complete.
+                If AsyncFileCopy.Main(File1, File2 & ".tmp") = False Then
 
                     CountCopy = CountCopy - 1
                     ResultColor = Color.DarkRed
@@ -204,6 +205,11 @@ Public Class CopyFolder
                         Exit For
 
                     End If
+
+                Else
+
+                    IO.File.Delete(File2)
+                    IO.File.Move(File2 & ".tmp", File2)
 
                 End If
 

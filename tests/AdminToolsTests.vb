@@ -109,6 +109,19 @@ Public Class AdminToolsTests
     End Sub
 
     <Fact>
+    Public Sub CopyFolder_AFailedCopyKeepsTheOldCopy()
+        Dim main As String = Folder("Archive/Main", "b.zip|2020-01-02")
+        Dim copy As String = Folder("Archive/Copy1", "b.zip|2019-05-05")
+        ' The main archive's file is held open for writing, as while it is being written.
+        Using held As New FileStream(Path.Combine(main, "b.zip"), FileMode.Open, FileAccess.ReadWrite, FileShare.None), frm As New CopyFolder
+            frm.Arc1.Text = main
+            frm.Arc2.Text = copy
+            Assert.Equal({"Закончить копирование файлов ?"}, TestData.Answering(Sub() Assert.Equal(0L, frm.StartCopy())))
+        End Using
+        Assert.Equal(#5/5/2019#, File.GetLastWriteTime(Path.Combine(copy, "b.zip")))
+    End Sub
+
+    <Fact>
     Public Sub EqualWriteTimes_AreNeitherCountedNorCopied()
         Dim main As String = Folder("Archive/Main", "a.zip|2020-01-01")
         Dim copy As String = Folder("Archive/Copy1", "a.zip|2020-01-01")
