@@ -186,6 +186,16 @@ Public Class AdminToolsTests
     End Sub
 
     <Fact>
+    Public Sub ArcFiles_AOneOffCopyWithNoFolderInTheGridOpensNothing()
+        Data.Query("DELETE FROM [Program ArcFolders]")
+        Using frm As New CopyArcs
+            frm.Show()
+            frm.ButCopyOne.PerformClick()
+            Assert.Empty(Application.OpenForms.OfType(Of CopyFolder))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ShareFiles_AccessTab_AppliesTheFolderDefaults_AndCompacts()
         Dim access As String = Folder("Access", "Склад.mdb|2020-01-01", "Учёт.accdb|2020-01-01", "System.mdw|2020-01-01")
         Data.Query("UPDATE [Program Parameters] SET DefaultPWD = 'pwd' WHERE Parameter = 'FolderAccess'")

@@ -57,6 +57,8 @@ Public Class ArcFiles
 
     Private Sub DataGridView1_DoubleClick(sender As Object, e As System.EventArgs) Handles DataGridView1.DoubleClick
         Dim drv As DataRowView = TryCast(ProgramArcFoldersBindingSource.Current(), DataRowView)
+        ' An empty grid has no current row, and so no folder to copy to.
+        If drv Is Nothing Then Exit Sub
         Dim row As MyPrograms.Program_ArcFoldersRow = TryCast(drv.Row, MyPrograms.Program_ArcFoldersRow)
         Dim frm As New CopyFolder()
         frm.Arc1.Text = ArcMain1
