@@ -20,10 +20,9 @@ Public Class MyLog
     Public Shared Function AddLog(ByVal TypeID As System.Diagnostics.TraceEventType, ByVal LogCaption As String, ByVal LogNote As String) As Boolean
         Try
             If AppLogWindows = "true" Then
-                ' Entries are always written as Information, whatever TypeID was passed.
-                My.Application.Log.WriteEntry(LogCaption + vbNewLine + LogNote, TraceEventType.Information)
+                My.Application.Log.WriteEntry(LogCaption + vbNewLine + LogNote, TypeID)
             ElseIf AppLogWindows = "false" Then
-                SaveLogFile(TraceEventType.Information, LogCaption, LogNote)
+                SaveLogFile(TypeID, LogCaption, LogNote)
             End If
         Catch ex As Exception
         End Try
@@ -33,14 +32,13 @@ Public Class MyLog
         Try
             ' A new adapter is made for every entry. Any failure is swallowed, so a logging error
             ' never reaches the caller.
-            Dim adaptet As New DataSetLOGTableAdapters.Program_LogTableAdapter
-            Dim ComputerName As String = System.Environment.UserDomainName.ToString + "\" + System.Environment.MachineName.ToString
-            Dim UserName As String = System.Environment.UserName().ToString
-            Dim AppName As String = My.Application.Info.AssemblyName
-            Dim AppTitle As String = ""
-            adaptet.Insert(ComputerName, UserName, AppName, Now, AppTitle, LogCaption, LogStatusID, LogNote)
-            adaptet.Dispose()
-            adaptet = Nothing
+            Using adaptet As New DataSetLOGTableAdapters.Program_LogTableAdapter
+                Dim ComputerName As String = System.Environment.UserDomainName.ToString + "\" + System.Environment.MachineName.ToString
+                Dim UserName As String = System.Environment.UserName().ToString
+                Dim AppName As String = My.Application.Info.AssemblyName
+                Dim AppTitle As String = ""
+                adaptet.Insert(ComputerName, UserName, AppName, Now, AppTitle, LogCaption, LogStatusID, LogNote)
+            End Using
         Catch ex As Exception
         End Try
     End Function
