@@ -9,6 +9,9 @@ Public Class CopyFolder
 
     Private Sub ButDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButDelete.Click
 
+        ' The progress bar shows only while a copy runs. Its loop lets clicks through, so Delete,
+        ' Copy and Status do nothing until it ends.
+        If ProgressBar1.Visible Then Exit Sub
         Try
 
             If MsgBox("Удалить папку архива: " & Arc2.Text, CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "Администратор") = MsgBoxResult.Ok Then
@@ -66,8 +69,12 @@ Public Class CopyFolder
 
     Private Sub ButCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButCopy.Click
 
+        If ProgressBar1.Visible Then Exit Sub
+        ' CopyAllFiles sets ProcessCopy only once the folders pass its checks, and ButClose clears
+        ' it, so a refused or stopped copy is not reported as done.
+        ProcessCopy = False
         CopyAllFiles()
-        MsgBox("Данные скопированы!", MsgBoxStyle.Information, "Администратор")
+        If ProcessCopy Then MsgBox("Данные скопированы!", MsgBoxStyle.Information, "Администратор")
 
     End Sub
 
@@ -246,6 +253,7 @@ Public Class CopyFolder
         Dim ListView1 As ListView
         Dim Listviewitem1 As ListViewItem
 
+        If ProgressBar1.Visible Then Exit Sub
         ListView1 = AsyncFileInfo.Main(Arc1.Text, Arc2.Text)
 
         ' If AsyncFileInfo.Main returns Nothing, the current list stays as it is.
