@@ -253,56 +253,58 @@ Public Class AsyncFileBackup
                         ' pruning, and ArcClearFiles removes such leftovers on the next run.
                         Dim tempFile As String = Path.Combine(FolderZip, GetRandomFile)
                         'Дальнейшая обработка файлов
-                        Dim fsOutput As FileStream = System.IO.File.Create(tempFile)
-                        Dim s As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(fsOutput)
-                        s.SetLevel(3) ' 0-9, 9 being the highest level of compression
-                        s.Password = Backup_Password   'Устанавливаем пароль
-                        'Need to call putnextentry for each file we compress
-                        For i As Integer = 0 To FilesSelect.Length - 1
-                            'Перебираем все файлы выделенные для архивации
-                            fi = New FileInfo(FilesSelect(i))
-                            ' add the file to the Zip file
-                            Dim entry As String, newObj As ICSharpCode.SharpZipLib.Zip.ZipEntry
-                            entry = Path.GetFileName(FilesSelect(i))
-                            entry = ICSharpCode.SharpZipLib.Zip.ZipEntry.CleanName(entry)
-                            newObj = New ICSharpCode.SharpZipLib.Zip.ZipEntry(entry)
-                            newObj.DateTime = fi.LastWriteTime
-                            newObj.Size = fi.Length
-                            s.PutNextEntry(newObj)
-                            Dim readBuffer As Byte()
-                            readBuffer = New Byte(4095) {}   ' Приходится прочитать файл в buffer, чтобы в цикле прочитать его частями
-                            Dim percentComplete As Integer, bytesRead As Integer
-                            MaxReadBytes = 0
-                            Using fsInput = System.IO.File.Open(FilesSelect(i), FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-                                Do
-                                    'Сохраняем частями и показываем процесс задания
-                                    bytesRead = fsInput.Read(readBuffer, 0, readBuffer.Length)
-                                    MaxReadBytes = MaxReadBytes + bytesRead
-                                    ' Percent is per source file and restarts for each one, e.g.
-                                    ' 8192 of 16384 bytes gives 50; an empty file counts as done.
-                                    percentComplete = If(fi.Length > 0, CInt(MaxReadBytes * 100L / fi.Length), 100) 'Процент выполнения
-                                    BackgroundWorker1.ReportProgress(percentComplete)
-                                    s.Write(readBuffer, 0, bytesRead)
-                                    ' A stop only ends the read loop of the current file. The
-                                    ' remaining files of the entry are still added, then the
-                                    ' archive is discarded below and no further entries are
-                                    ' processed.
-                                    If BackgroundWorker1.CancellationPending Then
-                                        newObj.Size = MaxReadBytes
-                                        SubStatus = "Stop Process"
-                                        BackgroundWorker1.ReportProgress(100, New Object() {FileID, SubStatus})
-                                        ArcWriteLog("Stop Process", FileZip)
-                                        Exit Do
-                                    End If
-                                Loop While bytesRead > 0
-                                fsInput.Close()
-                                fsInput.Dispose()
-                            End Using
+                        ' Using closes the temporary file also when a source file cannot be read.
+                        Using fsOutput As FileStream = System.IO.File.Create(tempFile)
+                            Dim s As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(fsOutput)
+                            s.SetLevel(3) ' 0-9, 9 being the highest level of compression
+                            s.Password = Backup_Password   'Устанавливаем пароль
+                            'Need to call putnextentry for each file we compress
+                            For i As Integer = 0 To FilesSelect.Length - 1
+                                'Перебираем все файлы выделенные для архивации
+                                fi = New FileInfo(FilesSelect(i))
+                                ' add the file to the Zip file
+                                Dim entry As String, newObj As ICSharpCode.SharpZipLib.Zip.ZipEntry
+                                entry = Path.GetFileName(FilesSelect(i))
+                                entry = ICSharpCode.SharpZipLib.Zip.ZipEntry.CleanName(entry)
+                                newObj = New ICSharpCode.SharpZipLib.Zip.ZipEntry(entry)
+                                newObj.DateTime = fi.LastWriteTime
+                                newObj.Size = fi.Length
+                                s.PutNextEntry(newObj)
+                                Dim readBuffer As Byte()
+                                readBuffer = New Byte(4095) {}   ' Приходится прочитать файл в buffer, чтобы в цикле прочитать его частями
+                                Dim percentComplete As Integer, bytesRead As Integer
+                                MaxReadBytes = 0
+                                Using fsInput = System.IO.File.Open(FilesSelect(i), FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                                    Do
+                                        'Сохраняем частями и показываем процесс задания
+                                        bytesRead = fsInput.Read(readBuffer, 0, readBuffer.Length)
+                                        MaxReadBytes = MaxReadBytes + bytesRead
+                                        ' Percent is per source file and restarts for each one, e.g.
+                                        ' 8192 of 16384 bytes gives 50; an empty file counts as done.
+                                        percentComplete = If(fi.Length > 0, CInt(MaxReadBytes * 100L / fi.Length), 100) 'Процент выполнения
+                                        BackgroundWorker1.ReportProgress(percentComplete)
+                                        s.Write(readBuffer, 0, bytesRead)
+                                        ' A stop only ends the read loop of the current file. The
+                                        ' remaining files of the entry are still added, then the
+                                        ' archive is discarded below and no further entries are
+                                        ' processed.
+                                        If BackgroundWorker1.CancellationPending Then
+                                            newObj.Size = MaxReadBytes
+                                            SubStatus = "Stop Process"
+                                            BackgroundWorker1.ReportProgress(100, New Object() {FileID, SubStatus})
+                                            ArcWriteLog("Stop Process", FileZip)
+                                            Exit Do
+                                        End If
+                                    Loop While bytesRead > 0
+                                    fsInput.Close()
+                                    fsInput.Dispose()
+                                End Using
 
-                        Next
-                        s.CloseEntry()
-                        s.Close()
-                        fsOutput.Close()
+                            Next
+                            s.CloseEntry()
+                            s.Close()
+                            fsOutput.Close()
+                        End Using
 
                         ' The rename happens only if no archive with this name appeared meanwhile
                         ' and no stop was requested. Otherwise the temporary file is deleted and
