@@ -31,6 +31,7 @@ Public Class AsyncFileInfoMethod
             ' Обновляем Список
             lvwFiles.Items.Clear()
             Dim aryFiles() As String = Directory.GetFiles(Folder1, "*.*")
+            ap.ProgressBar1.Maximum = aryFiles.Length
 
 
             Dim FILE_NAME1 As String
@@ -55,7 +56,7 @@ Public Class AsyncFileInfoMethod
 
                 FileInfo1 = New FileInfo(FILE_NAME1)
                 FILE_NAME2 = Path.Combine(Folder2, FileInfo1.Name)
-                ' Maximum is left at the default 100, so after 100 files the bar stays full.
+                ' The bar steps once per file, and is full when the last one starts.
                 ap.ProgressBar1.Increment(1)
 
                 itmRow(0) = FileInfo1.Name

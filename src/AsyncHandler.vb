@@ -84,7 +84,8 @@ Public Class AsyncFileCopy
         Else
             Console.WriteLine("Идет копирование: " & Arc1 & " ... ")
         End If
-
+        ' The copy has been started.
+        Return True
 
     End Function
 
