@@ -33,8 +33,9 @@ Public Class SetiingALL
         strpath = strpath.Replace("|DataDirectory|", My.Application.Info.DirectoryPath)
         Dim infile = New System.IO.FileInfo(strpath)
 
-        ' TickCount is in milliseconds, so 9135000 ms shows as "2.537" hours because Mid keeps
-        ' five characters.
+        ' The high-resolution timer counts from the start of the system without wrapping (TickCount
+        ' turns negative after 24.9 days); 9135 s shows as "2.537" hours because Mid keeps five
+        ' characters.
         Dim allstring As String() = {"Пользователь;" & System.Environment.UserName.ToString(),
                                      "Домен;" & System.Environment.UserDomainName.ToString(),
                                      "Компьютер;" & System.Environment.MachineName.ToString(),
@@ -43,7 +44,7 @@ Public Class SetiingALL
                                      "Файл настроек;" & infile.Name & " от " & infile.LastWriteTime,
                                      "Версия Windows;" & System.Environment.OSVersion.ToString(),
                                      "Runtime;" & System.Environment.Version.ToString(),
-                                     "Время Uptime;" & Mid(CStr(Environment.TickCount / 3600000), 1, 5) & " часов",
+                                     "Время Uptime;" & Mid(CStr(Stopwatch.GetTimestamp / Stopwatch.Frequency / 3600), 1, 5) & " часов",
                                      "Системный каталог;" & System.Environment.SystemDirectory.ToString(),
                                      "Текущий каталог;" & System.Environment.CurrentDirectory.ToString(),
                                      "Память WorkingSet;" & System.Environment.WorkingSet.ToString(),
