@@ -9,6 +9,9 @@ Public Class CopyFolder
 
     Private Sub ButDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButDelete.Click
 
+        ' The progress bar shows only while a copy runs. Its loop lets clicks through, so Delete,
+        ' Copy and Status do nothing until it ends.
+        If ProgressBar1.Visible Then Exit Sub
         Try
 
             If MsgBox("Удалить папку архива: " & Arc2.Text, CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "Администратор") = MsgBoxResult.Ok Then
@@ -66,8 +69,12 @@ Public Class CopyFolder
 
     Private Sub ButCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButCopy.Click
 
+        If ProgressBar1.Visible Then Exit Sub
+        ' CopyAllFiles sets ProcessCopy only once the folders pass its checks, and ButClose clears
+        ' it, so a refused or stopped copy is not reported as done.
+        ProcessCopy = False
         CopyAllFiles()
-        MsgBox("Данные скопированы!", MsgBoxStyle.Information, "Администратор")
+        If ProcessCopy Then MsgBox("Данные скопированы!", MsgBoxStyle.Information, "Администратор")
 
     End Sub
 
@@ -167,9 +174,8 @@ Public Class CopyFolder
 
                     ResultColor = Color.Green
                     ResultText(3) = "Cкопирован вместо " & FileInfo2.LastWriteTime
-                    ' The existing destination file is deleted before AsyncFileCopy.Main is called
-                    ' for it.
-                    IO.File.Delete(File2)
+                    ' The existing destination file is deleted only once its new copy is complete
+                    ' (below), so a failed or cancelled copy leaves it as it was.
                     Cop = True
 
                 Else
@@ -193,7 +199,9 @@ Public Class CopyFolder
                 ' CountCopy only counts copies that returned True.
                 CountCopy = CountCopy + 1
 
-                If AsyncFileCopy.Main(File1, File2) = False Then
+                ' The file is copied under a .tmp name beside the destination and takes its name
+                ' once complete.
+                If AsyncFileCopy.Main(File1, File2 & ".tmp") = False Then
 
                     CountCopy = CountCopy - 1
                     ResultColor = Color.DarkRed
@@ -204,6 +212,11 @@ Public Class CopyFolder
                         Exit For
 
                     End If
+
+                Else
+
+                    IO.File.Delete(File2)
+                    IO.File.Move(File2 & ".tmp", File2)
 
                 End If
 
@@ -240,6 +253,7 @@ Public Class CopyFolder
         Dim ListView1 As ListView
         Dim Listviewitem1 As ListViewItem
 
+        If ProgressBar1.Visible Then Exit Sub
         ListView1 = AsyncFileInfo.Main(Arc1.Text, Arc2.Text)
 
         ' If AsyncFileInfo.Main returns Nothing, the current list stays as it is.

@@ -32,10 +32,8 @@ Public Class AdminToolsTests
         Return Enumerable.Range(0, Count).Select(Function(h) Format(Now.AddDays(-Days), "yyyy-MM-dd ") & Format(h, "00") & "_00.zip|2020-01-01").ToArray
     End Function
 
-    <Fact>
-    Public Sub Backup_ZipsTheFileWithThePasswordAndPrunesOldArchives()
-        Dim arc As String = Folder("Archive/Main", Day(35, 3).Concat({"left.tmp|2020-01-01"}).ToArray)
-        Data.Query("UPDATE [Program ArcFiles] SET FileName = ?", Data.Database)
+    ''' <summary>Runs the backup as Архивация файлов. Старт does; gives its rows once its form has closed.</summary>
+    Private Shared Function RunBackup() As ListView
         Dim backup As New AsyncFileBackup
         Dim rows As ListView = backup.Controls.Find("Result", True)(0)
         backup.Run(True)
@@ -43,6 +41,14 @@ Public Class AdminToolsTests
         Do Until backup.IsDisposed OrElse Now > until
             Application.DoEvents()
         Loop
+        Return rows
+    End Function
+
+    <Fact>
+    Public Sub Backup_ZipsTheFileWithThePasswordAndPrunesOldArchives()
+        Dim arc As String = Folder("Archive/Main", Day(35, 3).Concat({"left.tmp|2020-01-01"}).ToArray)
+        Data.Query("UPDATE [Program ArcFiles] SET FileName = ?", Data.Database)
+        Dim rows As ListView = RunBackup()
         Assert.Equal("OK", rows.Items(0).SubItems(3).Text)
         Dim zip As String = Path.Combine(arc, Format(File.GetLastWriteTime(Data.Database), "yyyy-MM-dd HH_mm") & ".zip")
         Assert.Equal({Path.GetFileName(zip), "backup_log.txt"}, Directory.GetFiles(arc).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
@@ -54,6 +60,24 @@ Public Class AdminToolsTests
             Assert.Equal(z(0).Size, entry.Length)
         End Using
         Assert.Contains("Status=OK", File.ReadAllText(Path.Combine(arc, "backup_log.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Backup_AnEmptyFileIsZippedAndTheNextEntryToo()
+        Dim empty As String = Path.Combine(Folder("Data", "empty.txt|2020-01-01"), "empty.txt")
+        File.WriteAllText(empty, "")
+        Data.Query("UPDATE [Program ArcFiles] SET FileName = ?", empty)
+        Data.Query("INSERT INTO [Program ArcFiles] (FileName, FolderArc) VALUES (?, ?)", Data.Database, Path.Combine(Data.Folder, "Archive/Second"))
+        Assert.Equal({"OK", "OK"}, RunBackup().Items.Cast(Of ListViewItem).Select(Function(item) item.SubItems(3).Text))
+    End Sub
+
+    <Fact>
+    Public Sub Backup_AnEntryWhoseFolderCannotBeMadeLeavesTheArchiveBeforeIt()
+        ' The second entry's archive folder would lie inside a file.
+        Data.Query("UPDATE [Program ArcFiles] SET FileName = ?", Data.Database)
+        Data.Query("INSERT INTO [Program ArcFiles] (FileName, FolderArc) VALUES (?, ?)", Data.Database, Path.Combine(Data.Database, "Archive"))
+        RunBackup()
+        Assert.Single(Directory.GetFiles(Path.Combine(Data.Folder, "Archive/Main"), "*.zip"))
     End Sub
 
     <Fact>
@@ -82,6 +106,19 @@ Public Class AdminToolsTests
         For Each name As String In {"a.zip", "b.zip"}
             Assert.Equal(File.GetLastWriteTime(Path.Combine(main, name)), File.GetLastWriteTime(Path.Combine(copy, name)))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub CopyFolder_AFailedCopyKeepsTheOldCopy()
+        Dim main As String = Folder("Archive/Main", "b.zip|2020-01-02")
+        Dim copy As String = Folder("Archive/Copy1", "b.zip|2019-05-05")
+        ' The main archive's file is held open for writing, as while it is being written.
+        Using held As New FileStream(Path.Combine(main, "b.zip"), FileMode.Open, FileAccess.ReadWrite, FileShare.None), frm As New CopyFolder
+            frm.Arc1.Text = main
+            frm.Arc2.Text = copy
+            Assert.Equal({"Закончить копирование файлов ?"}, TestData.Answering(Sub() Assert.Equal(0L, frm.StartCopy())))
+        End Using
+        Assert.Equal(#5/5/2019#, File.GetLastWriteTime(Path.Combine(copy, "b.zip")))
     End Sub
 
     <Fact>
@@ -146,6 +183,16 @@ Public Class AdminToolsTests
             Assert.Equal({"Данные скопированы!"}, TestData.Answering(Sub() frm.ArcFiles3.Arcs_Copy(True)))
         End Using
         Assert.True(File.Exists(Path.Combine(copy, "a.zip")))
+    End Sub
+
+    <Fact>
+    Public Sub ArcFiles_AOneOffCopyWithNoFolderInTheGridOpensNothing()
+        Data.Query("DELETE FROM [Program ArcFolders]")
+        Using frm As New CopyArcs
+            frm.Show()
+            frm.ButCopyOne.PerformClick()
+            Assert.Empty(Application.OpenForms.OfType(Of CopyFolder))
+        End Using
     End Sub
 
     <Fact>
