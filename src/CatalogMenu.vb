@@ -77,13 +77,10 @@ Public Class CatalogMenu
                             .Text = row.GroupName
                         End If
 
-                        ' A mouse click raises both Click and MouseClick, so group buttons run the
-                        ' handler twice; the exit button gets Click only, so its confirmation box
-                        ' appears once.
+                        ' Click alone: a mouse click also raises MouseClick, which would run the
+                        ' handler a second time.
                         AddHandler .Click, AddressOf Button_Favorit_Click
-                        If .Text.ToLower <> "выход" Then
-                            AddHandler .MouseClick, AddressOf Button_Favorit_Click
-                        Else
+                        If .Text.ToLower = "выход" Then
                             .ForeColor = Color.Yellow
                         End If
 
@@ -132,13 +129,15 @@ Public Class CatalogMenu
                 Exit Sub
             End If
         ElseIf oMenu.GroupName.ToLower = "справка" Then
+            ' Shown before the file is loaded: Mono's RichTextBox drops the formatting of RTF
+            ' loaded while it is hidden.
+            ProgramList1.Visible = False
+            Start_Text.Visible = True
             'RTF файл с текстом
             Dim FileSprav As String = strPath("start.rtf")
             If File.Exists(FileSprav) Then
                 Start_Text.LoadFile(FileSprav, RichTextBoxStreamType.RichText)
             End If
-            ProgramList1.Visible = False
-            Start_Text.Visible = True
         ElseIf oMenu.GroupName = "ИЗБРАННОЕ" Then
             flagFavorite = True
         End If

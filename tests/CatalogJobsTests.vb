@@ -99,6 +99,20 @@ Public Class CatalogJobsTests
     End Sub
 
     <Fact>
+    Public Sub GroupButton_BuildsItsListOncePerMouseClick()
+        Dim frm As MainForm = Catalog()
+        Dim button As Button = frm.CatalogMenu2.FlowLayoutPanel1.Controls.OfType(Of Button).Single(Function(b) b.Text = "ПРОГРАММЫ")
+        ' A build of the list shows the wait cursor and then the default one: two changes.
+        Dim changes As Integer = 0
+        AddHandler frm.CursorChanged, Sub() changes += 1
+        ' The mouse's button down and up on the menu button, as the window system sends them.
+        Dim wndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        wndProc.Invoke(button, {Message.Create(button.Handle, &H201, New IntPtr(1), New IntPtr(5 << 16 Or 5))})
+        wndProc.Invoke(button, {Message.Create(button.Handle, &H202, IntPtr.Zero, New IntPtr(5 << 16 Or 5))})
+        Assert.Equal(2, changes)
+    End Sub
+
+    <Fact>
     Public Sub Delete_GreysTheProgramsItemAtOnce()
         Setup.ProgActivate(Nothing, 12, False)
         Dim list As ProgramList = Catalog().CatalogMenu2.ProgramList1
