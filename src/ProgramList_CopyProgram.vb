@@ -44,9 +44,11 @@ Partial Public Class ProgramList_CopyProgram
 
         Dim IconPath As String = galdelix.Win.Setup.GetPathApplication("images\leaderaccess.ico")
 
-        ' For an Access program the shortcut points at ProgramParams with no arguments. Otherwise
-        ' it points at the copied executable and passes ProgramParams as arguments.
+        ' For an Access program the shortcut points at the database of ProgramParams in the copy,
+        ' with no arguments. Otherwise it points at the copied executable and passes ProgramParams
+        ' as arguments.
         If InStr(fileName.ToLower, "msaccess.exe", CompareMethod.Text) > 0 Then
+            ProgramParams = IO.Path.Combine(FolderOut, IO.Path.GetFileName(ProgramParams.Replace("""", "")))
             galdelix.Win.Setup.CreateShortCutOnDesktopProgram(Me.IconName.Text, ProgramParams, "", Prog.ToolTipText, IconPath, 1)
         Else
             ' Only the file name is kept and moved into the copy, e.g. "C:\Src\app.exe" with

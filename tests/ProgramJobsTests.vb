@@ -69,6 +69,19 @@ Public Class ProgramJobsTests
     End Sub
 
     <Fact>
+    Public Sub WorkingVersion_OfAnAccessProgram_GetsAShortcutToTheCopiedDatabase()
+        Data.Query("UPDATE ProgramFiles SET FileApp = 'msaccess.exe' WHERE ProgramID = 12")
+        Setup.ProgActivate(Nothing, 12, False)
+        Dim row As MyPrograms.ProgramFilesRow = Program(12)
+        Dim version As String = Path.Combine(App.Folder(App.FolderType.Рабочие_версии, False), App.GetProgramNameWithVersion(row))
+        Using copy As New ProgramList_CopyProgram(row)
+            copy.Show()
+            TestData.Answering(Sub() copy.ButOK.PerformClick())
+        End Using
+        Assert.Equal("TargetPath=" & Path.Combine(version, "Склад.txt"), File.ReadAllLines(Path.Combine(Data.Folder, "Desktop", Path.GetFileName(version) & ".lnk"))(0))
+    End Sub
+
+    <Fact>
     Public Sub Favourites_SavedToDiskAndPutBack()
         App.SaveFavorite(2)
         Using ta As New ProgramFilesTableAdapter
