@@ -107,7 +107,9 @@ Public Class ProgramInfo
             Next
 
             If allVersion.Count = 1 Then
+                ' The hidden list drops the previous program's versions, which СТАРТ would take.
                 NumberVersion.Visible = False
+                NumberVersion.DataSource = Nothing
             Else
                 NumberVersion.Visible = True
                 NumberVersion.DataSource = New BindingSource(allVersion, Nothing)
@@ -124,6 +126,7 @@ Public Class ProgramInfo
             SetColor(r)
         Else
             NumberVersion.Visible = False
+            NumberVersion.DataSource = Nothing
         End If
 
     End Sub
@@ -144,7 +147,7 @@ Public Class ProgramInfo
         If Not (NumberVersion.SelectedValue Is Nothing) Then
             App.SelectedProgram(Prog.ProgramID) = NumberVersion.SelectedValue
         Else
-            App.SelectedProgram.Clear()
+            App.SelectedProgram.Remove(Prog.ProgramID)
         End If
         ProgramList1.Program_Start(Me.Prog)
     End Sub

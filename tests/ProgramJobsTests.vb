@@ -120,6 +120,29 @@ Public Class ProgramJobsTests
     End Sub
 
     <Fact>
+    Public Sub ChosenVersion_StaysWithItsProgram_WhenAProgramWithoutVersionsIsStartedFromTheCard()
+        Setup.ProgActivate(Nothing, 12, False)
+        Dim version As String = Path.Combine(App.Folder(App.FolderType.Рабочие_версии, False), "Склад 2026.01.01", "program.exe")
+        My.Computer.FileSystem.CopyDirectory(App.GetFolderWithID(Program(12)), Path.GetDirectoryName(version))
+        Using host As New Form, list As New ProgramList
+            host.Controls.Add(list)
+            host.Show()
+            galdelix.Win.Programs.CreateListProgram(list.ListViewMenu, New ImageList, 10)
+            Dim items = list.ListViewMenu.Items.Cast(Of ListViewItem).ToDictionary(Function(item) item.Text)
+            list.SetProgramCaption(items("Склад").Tag)
+            Dim card As ProgramInfo = list.Panel_Caption.Controls(0)
+            card.NumberVersion.SelectedValue = version
+            App.SelectedProgram(12) = version
+            items("Блокнот").Selected = True
+            list.SetProgramCaption(items("Блокнот").Tag)
+            card.ButExe.PerformClick()
+        End Using
+        Dim chosen As Object() = {App.SelectedProgram(12), App.SelectedProgram(13)}
+        App.SelectedProgram.Clear()
+        Assert.Equal({version, Nothing}, chosen)
+    End Sub
+
+    <Fact>
     Public Sub Download_OverHttpWithProgress_AndItsFailure()
         Dim port As Integer
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
