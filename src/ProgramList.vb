@@ -472,13 +472,16 @@ Public Class ProgramList
                 ' A zero width or height makes the Bitmap constructor throw; the message box
                 ' reports it.
                 Dim bitmap As New Bitmap(ListViewMenu.Width, ListViewMenu.Height)
-                Using Graphics As Graphics = Drawing.Graphics.FromImage(bitmap)
-                    Dim SolidBrush As New SolidBrush(Color.White)
+                Using Graphics As Graphics = Drawing.Graphics.FromImage(bitmap), SolidBrush As New SolidBrush(Color.White)
                     Graphics.FillRectangle(SolidBrush, 0, 0, ListViewMenu.Width, ListViewMenu.Height)
-                    Dim ImageLogo As Image = Image.FromFile(FillLogo)
-                    Graphics.DrawImage(ImageLogo, ListViewMenu.Width - ImageLogo.Width, ListViewMenu.Height - ImageLogo.Height, ImageLogo.Width, ImageLogo.Height)
+                    Using ImageLogo As Image = Image.FromFile(FillLogo)
+                        Graphics.DrawImage(ImageLogo, ListViewMenu.Width - ImageLogo.Width, ListViewMenu.Height - ImageLogo.Height, ImageLogo.Width, ImageLogo.Height)
+                    End Using
                 End Using
+                ' The bitmap drawn before is disposed once replaced.
+                Dim OldBitmap As Image = ListViewMenu.BackgroundImage
                 ListViewMenu.BackgroundImage = bitmap
+                If OldBitmap IsNot Nothing Then OldBitmap.Dispose()
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Администратор")

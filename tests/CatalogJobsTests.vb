@@ -113,6 +113,29 @@ Public Class CatalogJobsTests
     End Sub
 
     <Fact>
+    Public Sub ListBackground_RedrawnAtAResize_DisposesTheBitmapItReplaces()
+        Dim logo As String = Path.Combine(My.Application.Info.DirectoryPath, "images", "test-logo.bmp")
+        Directory.CreateDirectory(Path.GetDirectoryName(logo))
+        Using bitmap As New Drawing.Bitmap(20, 20)
+            bitmap.Save(logo, Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+        Data.Query("UPDATE [Program Parameters] SET ParameterValue = 'test-logo.bmp' WHERE Parameter = 'App.Start.Logo'")
+        Try
+            Using host As New Form, list As New ProgramList
+                host.Controls.Add(list)
+                host.Show()
+                list.Width += 10
+                Dim before As Drawing.Image = list.ListViewMenu.BackgroundImage
+                list.Width += 10
+                Assert.NotSame(before, list.ListViewMenu.BackgroundImage)
+                Assert.Throws(Of ArgumentException)(Function() before.Width)
+            End Using
+        Finally
+            File.Delete(logo)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Delete_GreysTheProgramsItemAtOnce()
         Setup.ProgActivate(Nothing, 12, False)
         Dim list As ProgramList = Catalog().CatalogMenu2.ProgramList1
