@@ -546,9 +546,12 @@ Public Class ProgramList
     End Sub
 
     Private Sub MenuRight_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuRight.VisibleChanged
-        ' Runs each time the menu opens. Errors such as no selected item are swallowed, so the
-        ' menu still shows with its previous states.
+        ' Runs each time the menu opens. With no item selected, the items, which act on the selected
+        ' program, are off, but for restoring the favourites.
         If sender.Visible = True Then
+            For Each item As ToolStripItem In MenuRight.Items
+                item.Enabled = ListViewMenu.SelectedItems.Count > 0 OrElse item Is ToolStripMenuItem_RestoreFavorite
+            Next
             Try
                 SetEnablesButtons()
             Catch ex As Exception

@@ -113,6 +113,20 @@ Public Class CatalogJobsTests
     End Sub
 
     <Fact>
+    Public Sub ContextMenu_WithNoProgramSelected_HasTheProgramsItemsOff()
+        Dim list As ProgramList = Catalog().CatalogMenu2.ProgramList1
+        list.ListViewMenu.SelectedItems.Clear()
+        list.MenuRight.Show(list.ListViewMenu, Drawing.Point.Empty)
+        Assert.False(list.MenuItem_BuyProg.Enabled)
+        Assert.False(list.MenuItem_AddFavorite.Enabled)
+        list.MenuRight.Close()
+        list.ListViewMenu.Items(0).Selected = True
+        list.MenuRight.Show(list.ListViewMenu, Drawing.Point.Empty)
+        Assert.True(list.MenuItem_BuyProg.Enabled)
+        list.MenuRight.Close()
+    End Sub
+
+    <Fact>
     Public Sub ListBackground_RedrawnAtAResize_DisposesTheBitmapItReplaces()
         Dim logo As String = Path.Combine(My.Application.Info.DirectoryPath, "images", "test-logo.bmp")
         Directory.CreateDirectory(Path.GetDirectoryName(logo))
