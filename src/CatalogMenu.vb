@@ -29,6 +29,7 @@ Public Class CatalogMenu
         ComboBox_Setting.Visible = ComboBox_Setting.Items.Count > 1
     End Sub
     Private Sub CatalogControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim TableAdapter As MyProgramsTableAdapters.MenuTableAdapter = Nothing
         Try
             formSplashScreen.PrintStatusInfo("Загрузка меню ...")
             MainForm.Cursor = Cursors.WaitCursor
@@ -38,10 +39,15 @@ Public Class CatalogMenu
             'Проверка наличия файла настроек
             If Not File.Exists(FillCombobox.GetFirstFileSetting) Then Exit Sub
             'Заполнение меню
-            Dim TableAdapter As New MyProgramsTableAdapters.MenuTableAdapter
+            TableAdapter = New MyProgramsTableAdapters.MenuTableAdapter
             Dim myMenu As MyPrograms.MenuDataTable = New MyPrograms.MenuDataTable
             TableAdapter.Fill(myMenu)
-            ' Clearing first keeps a reload from the settings list from duplicating buttons.
+            ' Clearing first keeps a reload from the settings list from duplicating buttons; the old
+            ' controls are disposed, and so are the images the buttons loaded from files.
+            For Each oOld As Control In FlowLayoutPanel1.Controls.Cast(Of Control).ToArray
+                If TypeOf oOld Is Button AndAlso CType(oOld, Button).Image IsNot Nothing Then CType(oOld, Button).Image.Dispose()
+                oOld.Dispose()
+            Next
             FlowLayoutPanel1.Controls.Clear()
             For Each row As MyPrograms.MenuRow In myMenu.Rows
                 If Roles.VerifyRole(row.RoleGroups, row.RoleComputers) Then
@@ -105,19 +111,19 @@ Public Class CatalogMenu
             Dim oCatalogNotes As New CatalogNotes
             FlowLayoutPanel1.Controls.Add(oCatalogNotes)
             FlowLayoutPanel1.SetFlowBreak(oCatalogNotes, True)
-
-            TableAdapter.Dispose()
-            MainForm.Cursor = Cursors.Default
         Catch ex As Exception
             ' Any load error is shown in full and logged, and the menu is left as far as it was
             ' built.
             MsgBox(ex.ToString, MsgBoxStyle.Critical, "CatalogMenu.Администратор")
             MyLog.AddLog(ex, "Ошибка")
+        Finally
+            If TableAdapter IsNot Nothing Then TableAdapter.Dispose()
+            MainForm.Cursor = Cursors.Default
         End Try
     End Sub
 #End Region
 #Region "Реакция на нажатие кнопки на элементе меню"
-    Private Sub Button_Favorit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Favorit.MouseHover, Button_Favorit.Click
+    Private Sub Button_Favorit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Favorit.Click
         ' Every button wired to this handler must carry its MenuRow in Tag.
         Dim oMenu As MyPrograms.MenuRow = sender.tag
         Dim group As Long = oMenu.GroupID
@@ -138,7 +144,7 @@ Public Class CatalogMenu
             If File.Exists(FileSprav) Then
                 Start_Text.LoadFile(FileSprav, RichTextBoxStreamType.RichText)
             End If
-        ElseIf oMenu.GroupName = "ИЗБРАННОЕ" Then
+        ElseIf oMenu.GroupName.ToLower = "избранное" Then
             flagFavorite = True
         End If
 

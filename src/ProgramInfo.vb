@@ -46,16 +46,17 @@ Public Class ProgramInfo
     Public Sub Load_program(ByVal r As MyPrograms.ProgramFilesRow, ByVal prgList1 As ProgramList)
         If r.IsDescriptionNull = False Then
             Try
+                ' Saved version choices are read here, before SetListPrograms, because it looks
+                ' them up in App.SelectedProgram to preselect the version; first, so that a logo
+                ' that fails to load does not skip them.
+                App.ReadSetting(App.CatalogSetting.Выбранные_программы, App.SelectedProgram)
+
                 If File.Exists(r.Item("ImagePath")) Then
                     Logo.Load(r.Item("ImagePath"))
                 Else
                     ' Clears the image so the previous program's logo does not stay on screen.
                     Logo.Image = Nothing
                 End If
-
-                ' Saved version choices are read here, before SetListPrograms, because it looks
-                ' them up in App.SelectedProgram to preselect the version.
-                App.ReadSetting(App.CatalogSetting.Выбранные_программы, App.SelectedProgram)
             Catch ex As Exception
 
             End Try

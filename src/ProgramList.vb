@@ -523,9 +523,8 @@ Public Class ProgramList
         Dim row As ProgramFilesRow = ListViewMenu.SelectedItems(0).Tag
         Dim tableAD As New ProgramFilesTableAdapter
         tableAD.FavoriteDeleteProgram(row.ProgramID)
-        ' The list is rebuilt only while the favourites group is shown; the name must match
-        ' exactly.
-        If GroupName1 = "ИЗБРАННОЕ" Then
+        ' The list is rebuilt only while the favourites group is shown, in any case of its name.
+        If GroupName1.ToLower = "избранное" Then
             RefreshListProgram()
         End If
     End Sub
