@@ -472,13 +472,16 @@ Public Class ProgramList
                 ' A zero width or height makes the Bitmap constructor throw; the message box
                 ' reports it.
                 Dim bitmap As New Bitmap(ListViewMenu.Width, ListViewMenu.Height)
-                Using Graphics As Graphics = Drawing.Graphics.FromImage(bitmap)
-                    Dim SolidBrush As New SolidBrush(Color.White)
+                Using Graphics As Graphics = Drawing.Graphics.FromImage(bitmap), SolidBrush As New SolidBrush(Color.White)
                     Graphics.FillRectangle(SolidBrush, 0, 0, ListViewMenu.Width, ListViewMenu.Height)
-                    Dim ImageLogo As Image = Image.FromFile(FillLogo)
-                    Graphics.DrawImage(ImageLogo, ListViewMenu.Width - ImageLogo.Width, ListViewMenu.Height - ImageLogo.Height, ImageLogo.Width, ImageLogo.Height)
+                    Using ImageLogo As Image = Image.FromFile(FillLogo)
+                        Graphics.DrawImage(ImageLogo, ListViewMenu.Width - ImageLogo.Width, ListViewMenu.Height - ImageLogo.Height, ImageLogo.Width, ImageLogo.Height)
+                    End Using
                 End Using
+                ' The bitmap drawn before is disposed once replaced.
+                Dim OldBitmap As Image = ListViewMenu.BackgroundImage
                 ListViewMenu.BackgroundImage = bitmap
+                If OldBitmap IsNot Nothing Then OldBitmap.Dispose()
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Администратор")
@@ -520,9 +523,8 @@ Public Class ProgramList
         Dim row As ProgramFilesRow = ListViewMenu.SelectedItems(0).Tag
         Dim tableAD As New ProgramFilesTableAdapter
         tableAD.FavoriteDeleteProgram(row.ProgramID)
-        ' The list is rebuilt only while the favourites group is shown; the name must match
-        ' exactly.
-        If GroupName1 = "ИЗБРАННОЕ" Then
+        ' The list is rebuilt only while the favourites group is shown, in any case of its name.
+        If GroupName1.ToLower = "избранное" Then
             RefreshListProgram()
         End If
     End Sub
@@ -543,9 +545,12 @@ Public Class ProgramList
     End Sub
 
     Private Sub MenuRight_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuRight.VisibleChanged
-        ' Runs each time the menu opens. Errors such as no selected item are swallowed, so the
-        ' menu still shows with its previous states.
+        ' Runs each time the menu opens. With no item selected, the items, which act on the selected
+        ' program, are off, but for restoring the favourites.
         If sender.Visible = True Then
+            For Each item As ToolStripItem In MenuRight.Items
+                item.Enabled = ListViewMenu.SelectedItems.Count > 0 OrElse item Is ToolStripMenuItem_RestoreFavorite
+            Next
             Try
                 SetEnablesButtons()
             Catch ex As Exception

@@ -99,6 +99,57 @@ Public Class CatalogJobsTests
     End Sub
 
     <Fact>
+    Public Sub GroupButton_BuildsItsListOncePerMouseClick()
+        Dim frm As MainForm = Catalog()
+        Dim button As Button = frm.CatalogMenu2.FlowLayoutPanel1.Controls.OfType(Of Button).Single(Function(b) b.Text = "ПРОГРАММЫ")
+        ' A build of the list shows the wait cursor and then the default one: two changes.
+        Dim changes As Integer = 0
+        AddHandler frm.CursorChanged, Sub() changes += 1
+        ' The mouse's button down and up on the menu button, as the window system sends them.
+        Dim wndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        wndProc.Invoke(button, {Message.Create(button.Handle, &H201, New IntPtr(1), New IntPtr(5 << 16 Or 5))})
+        wndProc.Invoke(button, {Message.Create(button.Handle, &H202, IntPtr.Zero, New IntPtr(5 << 16 Or 5))})
+        Assert.Equal(2, changes)
+    End Sub
+
+    <Fact>
+    Public Sub ContextMenu_WithNoProgramSelected_HasTheProgramsItemsOff()
+        Dim list As ProgramList = Catalog().CatalogMenu2.ProgramList1
+        list.ListViewMenu.SelectedItems.Clear()
+        list.MenuRight.Show(list.ListViewMenu, Drawing.Point.Empty)
+        Assert.False(list.MenuItem_BuyProg.Enabled)
+        Assert.False(list.MenuItem_AddFavorite.Enabled)
+        list.MenuRight.Close()
+        list.ListViewMenu.Items(0).Selected = True
+        list.MenuRight.Show(list.ListViewMenu, Drawing.Point.Empty)
+        Assert.True(list.MenuItem_BuyProg.Enabled)
+        list.MenuRight.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ListBackground_RedrawnAtAResize_DisposesTheBitmapItReplaces()
+        Dim logo As String = Path.Combine(My.Application.Info.DirectoryPath, "images", "test-logo.bmp")
+        Directory.CreateDirectory(Path.GetDirectoryName(logo))
+        Using bitmap As New Drawing.Bitmap(20, 20)
+            bitmap.Save(logo, Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+        Data.Query("UPDATE [Program Parameters] SET ParameterValue = 'test-logo.bmp' WHERE Parameter = 'App.Start.Logo'")
+        Try
+            Using host As New Form, list As New ProgramList
+                host.Controls.Add(list)
+                host.Show()
+                list.Width += 10
+                Dim before As Drawing.Image = list.ListViewMenu.BackgroundImage
+                list.Width += 10
+                Assert.NotSame(before, list.ListViewMenu.BackgroundImage)
+                Assert.Throws(Of ArgumentException)(Function() before.Width)
+            End Using
+        Finally
+            File.Delete(logo)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Delete_GreysTheProgramsItemAtOnce()
         Setup.ProgActivate(Nothing, 12, False)
         Dim list As ProgramList = Catalog().CatalogMenu2.ProgramList1

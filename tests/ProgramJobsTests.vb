@@ -96,6 +96,19 @@ Public Class ProgramJobsTests
     End Sub
 
     <Fact>
+    Public Sub WorkingVersion_OfAnAccessProgram_GetsAShortcutToTheCopiedDatabase()
+        Data.Query("UPDATE ProgramFiles SET FileApp = 'msaccess.exe' WHERE ProgramID = 12")
+        Setup.ProgActivate(Nothing, 12, False)
+        Dim row As MyPrograms.ProgramFilesRow = Program(12)
+        Dim version As String = Path.Combine(App.Folder(App.FolderType.Рабочие_версии, False), App.GetProgramNameWithVersion(row))
+        Using copy As New ProgramList_CopyProgram(row)
+            copy.Show()
+            TestData.Answering(Sub() copy.ButOK.PerformClick())
+        End Using
+        Assert.Equal("TargetPath=" & Path.Combine(version, "Склад.txt"), File.ReadAllLines(Path.Combine(Data.Folder, "Desktop", Path.GetFileName(version) & ".lnk"))(0))
+    End Sub
+
+    <Fact>
     Public Sub Favourites_SavedToDiskAndPutBack()
         App.SaveFavorite(2)
         Using ta As New ProgramFilesTableAdapter
@@ -131,6 +144,29 @@ Public Class ProgramJobsTests
         End Using
         App.SelectedProgram.Clear()
         Assert.True(TestData.WaitForFile(Path.Combine(version, "starts.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub ChosenVersion_StaysWithItsProgram_WhenAProgramWithoutVersionsIsStartedFromTheCard()
+        Setup.ProgActivate(Nothing, 12, False)
+        Dim version As String = Path.Combine(App.Folder(App.FolderType.Рабочие_версии, False), "Склад 2026.01.01", "program.exe")
+        My.Computer.FileSystem.CopyDirectory(App.GetFolderWithID(Program(12)), Path.GetDirectoryName(version))
+        Using host As New Form, list As New ProgramList
+            host.Controls.Add(list)
+            host.Show()
+            galdelix.Win.Programs.CreateListProgram(list.ListViewMenu, New ImageList, 10)
+            Dim items = list.ListViewMenu.Items.Cast(Of ListViewItem).ToDictionary(Function(item) item.Text)
+            list.SetProgramCaption(items("Склад").Tag)
+            Dim card As ProgramInfo = list.Panel_Caption.Controls(0)
+            card.NumberVersion.SelectedValue = version
+            App.SelectedProgram(12) = version
+            items("Блокнот").Selected = True
+            list.SetProgramCaption(items("Блокнот").Tag)
+            card.ButExe.PerformClick()
+        End Using
+        Dim chosen As Object() = {App.SelectedProgram(12), App.SelectedProgram(13)}
+        App.SelectedProgram.Clear()
+        Assert.Equal({version, Nothing}, chosen)
     End Sub
 
     <Fact>
