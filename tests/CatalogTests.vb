@@ -1,12 +1,12 @@
 Imports System.IO
 
 ''' <summary>
-''' The catalog's own jobs through its forms as the program joins them: the main form's menu and
+''' What the catalog does through its forms as the program joins them: the main form's menu and
 ''' lists, the install folder at start, the command line, the catalog's update and installer, the
 ''' log viewer and the administrator's remaining items.
 ''' </summary>
 <Collection("Program")>
-Public Class CatalogJobsTests
+Public Class CatalogTests
     Implements IDisposable
 
     Private ReadOnly Data As New TestData
