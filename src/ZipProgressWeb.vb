@@ -46,7 +46,7 @@ Public Class ZipProgressWeb
 
     Private Sub _Downloader_FileDownloadFailed(ByVal ex As System.Exception) Handles _Downloader.FileDownloadFailed
 
-        lblProgress.Text = ex.Message.ToString()
+        lblProgress.Text = ex.Message
 
     End Sub
 
