@@ -168,8 +168,7 @@ Public Class ProgramInfo
         End If
 
         Dim pr_tableAdapter As New MyProgramsTableAdapters.ProgramFilesTableAdapter
-        Dim pr_dt As New MyPrograms.ProgramFilesDataTable
-        pr_dt = pr_tableAdapter.GetProgramByAddID(2)
+        Dim pr_dt As MyPrograms.ProgramFilesDataTable = pr_tableAdapter.GetProgramByAddID(2)
         ' If no row is found, nothing is shown to the user.
         If (pr_dt.Rows.Count <> 0) Then
             Dim pr = CType(pr_dt.Rows(0), MyPrograms.ProgramFilesRow)
