@@ -3,7 +3,7 @@ Imports System.Linq
 Imports psHtmlCMS.Common
 Public Class ProgramGroup
 
-    Private Sub ProgramInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ProgramGroup_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 

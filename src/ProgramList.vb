@@ -15,7 +15,7 @@ Public Class ProgramList
     Private ProgramInfo1 As New ProgramInfo
     Public GroupName1 As String = ""
 
-    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ProgramList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         formSplashScreen.PrintStatusInfo("Загрузка иконок ...")
         Try
             formSplashScreen.PrintStatusInfo("Построение списка программ ...")
