@@ -41,10 +41,10 @@ End Class
 
 Public Class AsyncArcDelete
     Public Overloads Shared Function Main(Folder2 As String) As Long
-        Dim kcenv As New AsyncArcDeleteMethod()
+        Dim arcMethod As New AsyncArcDeleteMethod()
 
         ' Create delegate for async call of MainMethod 
-        Dim caller As AsyncArcDeleteCaller = AddressOf kcenv.MainMethod
+        Dim caller As AsyncArcDeleteCaller = AddressOf arcMethod.MainMethod
 
         Dim asyncResult As IAsyncResult = Nothing
         Dim retValTid As Integer = 0

@@ -44,10 +44,10 @@ End Class
 
 Public Class AsyncArcInfo
     Public Shared Function Main(Folder1 As String, Folder2 As String) As Long
-        Dim kcenv As New AsyncArcInfoMethod()
+        Dim arcMethod As New AsyncArcInfoMethod()
 
         ' Create delegate for async call of MainMethod 
-        Dim caller As AsyncArcCaller = AddressOf kcenv.MainMethod
+        Dim caller As AsyncArcCaller = AddressOf arcMethod.MainMethod
 
         Dim asyncResult As IAsyncResult = Nothing
         ' MainMethod writes the worker's thread id here through ByRef, and EndInvoke copies it
