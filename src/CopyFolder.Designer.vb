@@ -23,8 +23,8 @@ Partial Class CopyFolder
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim ListViewItem1 As System.Windows.Forms.ListViewItem = New System.Windows.Forms.ListViewItem(New String() {"", "", ""}, -1)
-        Me.UncopiedFilesGroupBox = New System.Windows.Forms.GroupBox()
-        Me.UncopiedFilesSplitContainer = New System.Windows.Forms.SplitContainer()
+        Me.ResultGroupBox = New System.Windows.Forms.GroupBox()
+        Me.ResultSplitContainer = New System.Windows.Forms.SplitContainer()
         Me.Result = New System.Windows.Forms.ListView()
         Me.File = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.Date1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
@@ -41,45 +41,45 @@ Partial Class CopyFolder
         Me.ButFolder2 = New System.Windows.Forms.Button()
         Me.Arc2 = New System.Windows.Forms.TextBox()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.UncopiedFilesGroupBox.SuspendLayout()
-        CType(Me.UncopiedFilesSplitContainer, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.UncopiedFilesSplitContainer.Panel1.SuspendLayout()
-        Me.UncopiedFilesSplitContainer.Panel2.SuspendLayout()
-        Me.UncopiedFilesSplitContainer.SuspendLayout()
+        Me.ResultGroupBox.SuspendLayout()
+        CType(Me.ResultSplitContainer, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ResultSplitContainer.Panel1.SuspendLayout()
+        Me.ResultSplitContainer.Panel2.SuspendLayout()
+        Me.ResultSplitContainer.SuspendLayout()
         Me.SuspendLayout()
         '
-        'UncopiedFilesGroupBox
+        'ResultGroupBox
         '
-        Me.UncopiedFilesGroupBox.Controls.Add(Me.UncopiedFilesSplitContainer)
-        Me.UncopiedFilesGroupBox.Location = New System.Drawing.Point(11, 66)
-        Me.UncopiedFilesGroupBox.Name = "UncopiedFilesGroupBox"
-        Me.UncopiedFilesGroupBox.Size = New System.Drawing.Size(552, 373)
-        Me.UncopiedFilesGroupBox.TabIndex = 10
-        Me.UncopiedFilesGroupBox.TabStop = False
-        Me.UncopiedFilesGroupBox.Text = "Результат"
+        Me.ResultGroupBox.Controls.Add(Me.ResultSplitContainer)
+        Me.ResultGroupBox.Location = New System.Drawing.Point(11, 66)
+        Me.ResultGroupBox.Name = "ResultGroupBox"
+        Me.ResultGroupBox.Size = New System.Drawing.Size(552, 373)
+        Me.ResultGroupBox.TabIndex = 10
+        Me.ResultGroupBox.TabStop = False
+        Me.ResultGroupBox.Text = "Результат"
         '
-        'UncopiedFilesSplitContainer
+        'ResultSplitContainer
         '
-        Me.UncopiedFilesSplitContainer.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.UncopiedFilesSplitContainer.Location = New System.Drawing.Point(3, 16)
-        Me.UncopiedFilesSplitContainer.Name = "UncopiedFilesSplitContainer"
-        Me.UncopiedFilesSplitContainer.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.ResultSplitContainer.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ResultSplitContainer.Location = New System.Drawing.Point(3, 16)
+        Me.ResultSplitContainer.Name = "ResultSplitContainer"
+        Me.ResultSplitContainer.Orientation = System.Windows.Forms.Orientation.Horizontal
         '
-        'UncopiedFilesSplitContainer.Panel1
+        'ResultSplitContainer.Panel1
         '
-        Me.UncopiedFilesSplitContainer.Panel1.Controls.Add(Me.Result)
+        Me.ResultSplitContainer.Panel1.Controls.Add(Me.Result)
         '
-        'UncopiedFilesSplitContainer.Panel2
+        'ResultSplitContainer.Panel2
         '
-        Me.UncopiedFilesSplitContainer.Panel2.Controls.Add(Me.ProgressBar1)
-        Me.UncopiedFilesSplitContainer.Panel2.Controls.Add(Me.ButDelete)
-        Me.UncopiedFilesSplitContainer.Panel2.Controls.Add(Me.ButStat)
-        Me.UncopiedFilesSplitContainer.Panel2.Controls.Add(Me.ButCopy)
-        Me.UncopiedFilesSplitContainer.Panel2.Controls.Add(Me.ButClose)
-        Me.UncopiedFilesSplitContainer.Size = New System.Drawing.Size(546, 354)
-        Me.UncopiedFilesSplitContainer.SplitterDistance = 303
-        Me.UncopiedFilesSplitContainer.SplitterWidth = 1
-        Me.UncopiedFilesSplitContainer.TabIndex = 0
+        Me.ResultSplitContainer.Panel2.Controls.Add(Me.ProgressBar1)
+        Me.ResultSplitContainer.Panel2.Controls.Add(Me.ButDelete)
+        Me.ResultSplitContainer.Panel2.Controls.Add(Me.ButStat)
+        Me.ResultSplitContainer.Panel2.Controls.Add(Me.ButCopy)
+        Me.ResultSplitContainer.Panel2.Controls.Add(Me.ButClose)
+        Me.ResultSplitContainer.Size = New System.Drawing.Size(546, 354)
+        Me.ResultSplitContainer.SplitterDistance = 303
+        Me.ResultSplitContainer.SplitterWidth = 1
+        Me.ResultSplitContainer.TabIndex = 0
         '
         'Result
         '
@@ -223,21 +223,21 @@ Partial Class CopyFolder
         Me.Controls.Add(Me.ButFolder1)
         Me.Controls.Add(Me.Arc1)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.UncopiedFilesGroupBox)
+        Me.Controls.Add(Me.ResultGroupBox)
         Me.Name = "CopyFolder"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Копирование архива"
-        Me.UncopiedFilesGroupBox.ResumeLayout(False)
-        Me.UncopiedFilesSplitContainer.Panel1.ResumeLayout(False)
-        Me.UncopiedFilesSplitContainer.Panel2.ResumeLayout(False)
-        CType(Me.UncopiedFilesSplitContainer, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.UncopiedFilesSplitContainer.ResumeLayout(False)
+        Me.ResultGroupBox.ResumeLayout(False)
+        Me.ResultSplitContainer.Panel1.ResumeLayout(False)
+        Me.ResultSplitContainer.Panel2.ResumeLayout(False)
+        CType(Me.ResultSplitContainer, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResultSplitContainer.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
     End Sub
-    Private WithEvents UncopiedFilesGroupBox As System.Windows.Forms.GroupBox
-    Private WithEvents UncopiedFilesSplitContainer As System.Windows.Forms.SplitContainer
+    Private WithEvents ResultGroupBox As System.Windows.Forms.GroupBox
+    Private WithEvents ResultSplitContainer As System.Windows.Forms.SplitContainer
     Private WithEvents Result As System.Windows.Forms.ListView
     Private WithEvents File As System.Windows.Forms.ColumnHeader
     Private WithEvents Date1 As System.Windows.Forms.ColumnHeader
