@@ -26,9 +26,7 @@ End Class
 Public Class AsyncFileCopy
 
     Public Shared Function Main(ByVal Arc1 As String, ByVal Arc2 As String) As Boolean
-        Dim result As Boolean
-        result = Main1(Arc1, Arc2)
-        Return result
+        Return Main1(Arc1, Arc2)
     End Function
 
     Public Shared Function Main1(ByVal Arc1 As String, ByVal Arc2 As String) As Boolean
