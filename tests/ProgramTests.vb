@@ -7,7 +7,7 @@ Imports MyProgramsTableAdapters
 ''' own update, and the rules these rest on.
 ''' </summary>
 <Collection("Program")>
-Public Class ProgramJobsTests
+Public Class ProgramTests
     Implements IDisposable
 
     Private ReadOnly Data As New TestData
