@@ -180,7 +180,7 @@ Public Class Roles
 
                     Dim s As System.String
 
-                    For I = 0 To CInt(sr.Properties("member").Count) - 1 'проходим по всем строкам коллекции наименование-пользователь
+                    For I = 0 To sr.Properties("member").Count - 1 'проходим по всем строкам коллекции наименование-пользователь
                         member = sr.Properties("member").Item(I).ToString()
                         ' A member is a distinguished name. The text between the first "=" and the
                         ' first "," becomes the value. For "CN=Smith,OU=Staff", I1=2, I2=8, giving

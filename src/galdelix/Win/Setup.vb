@@ -186,7 +186,7 @@ Public Class Setup
                     With MyShortcut
                         .TargetPath = TargetPath
                         .Arguments = Arguments
-                        .WindowStyle = CInt(WindowStyle)
+                        .WindowStyle = WindowStyle
                         '         1. Open normal window  ( WindowStyle = 1 )
                         '         3. Open Maximized window  ( WindowStyle = 3 )
                         '         7. Open Minimized window  ( WindowStyle = 7 )
@@ -696,7 +696,7 @@ setbyip:
                 Dim MyHttpWebRequest As HttpWebRequest = CType(HttpWebRequest.Create(strFileName), HttpWebRequest)
                 MyHttpWebRequest.Timeout = 10000
                 Dim MyHttpWebResponse As HttpWebResponse = CType(MyHttpWebRequest.GetResponse, HttpWebResponse)
-                LastWriteTime = CType(MyHttpWebResponse.LastModified, Date)
+                LastWriteTime = MyHttpWebResponse.LastModified
                 MyHttpWebResponse.Close()
                 MyHttpWebRequest.Abort()
                 Return True

@@ -81,8 +81,8 @@ Public Class Programs
                         Next ext
                     End If
                     Dim newlist As New ListViewItem
-                    newlist.ToolTipText = CStr(row.ToolTipText)
-                    newlist.Text = CStr(row.Text)
+                    newlist.ToolTipText = row.ToolTipText
+                    newlist.Text = row.Text
                     newlist.Font = New Font("Tahoma", 9)
                     newlist.Tag = row
                     Dim verifyrole As Boolean = False
