@@ -300,8 +300,7 @@ L0:
     End Function
     Public Shared Function GetZipFileName(Prog As MyPrograms.ProgramFilesRow)
         Dim FolderName As String = GetFolder(Prog.FolderAppID)
-        Dim strfile As Object = IO.Path.Combine(FolderName, Prog.FileZip)
-        Return strfile
+        Return IO.Path.Combine(FolderName, Prog.FileZip)
     End Function
 #End Region
 

@@ -34,8 +34,7 @@ Public NotInheritable Class formSetup
                 If IsNumeric(AdID) Then
 
                     Dim taProgram As New MyProgramsTableAdapters.ProgramFilesTableAdapter
-                    Dim cnStr As String = galdelix.Win.Config.GetConnectionString("")
-                    taProgram.Connection.ConnectionString = cnStr
+                    taProgram.Connection.ConnectionString = galdelix.Win.Config.GetConnectionString("")
                     Dim dtProgram As New MyPrograms.ProgramFilesDataTable
                     dtProgram = taProgram.GetProgramByAddID(CInt(AdID))
 
