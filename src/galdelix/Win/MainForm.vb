@@ -228,8 +228,7 @@ Partial Public Class MainForm
         Dim arr_name() As String
         Dim newFile As String
         Dim ErrorFile As String
-        Dim NewFileDir As String
-        Dim ErrorDir As String
+        Dim OKFile As String
         For Each nameFile In arrFiles
 
             ' A listed file may be gone by the time it is reached; it is skipped.
@@ -246,8 +245,8 @@ Partial Public Class MainForm
                 Dim FileTextOK As String
                 Dim FileTextError As String
                 ErrorFile = System.IO.Path.GetDirectoryName(nameFile) & "\Error\" & System.IO.Path.GetFileName(nameFile)  'сохраняем файлы в папку
-                ErrorDir = System.IO.Path.GetDirectoryName(nameFile) & "\Error\Прочти.txt"
-                NewFileDir = System.IO.Path.GetDirectoryName(nameFile) & "\OK\" & System.IO.Path.GetFileName(nameFile)  'сохраняем файлы в папку
+                FileTextError = System.IO.Path.GetDirectoryName(nameFile) & "\Error\Прочти.txt"
+                OKFile = System.IO.Path.GetDirectoryName(nameFile) & "\OK\" & System.IO.Path.GetFileName(nameFile)  'сохраняем файлы в папку
                 FileTextOK = System.IO.Path.GetDirectoryName(nameFile) & "\OK\Прочти.txt"
 
                 If IsNumeric(arr_name(0)) Then
@@ -270,13 +269,13 @@ Partial Public Class MainForm
                                 'Добавим добавление в избранное
                                 If s_active = True Then
                                     .Program_AddFavorit(pr)
-                                    If System.IO.File.Exists(NewFileDir) Then
-                                        System.IO.File.Delete(NewFileDir)
+                                    If System.IO.File.Exists(OKFile) Then
+                                        System.IO.File.Delete(OKFile)
                                     End If
                                     ' File.Move throws if the target exists, so an older copy in
                                     ' OK is deleted first. The same applies to the Error branch
                                     ' below.
-                                    System.IO.File.Move(nameFile, NewFileDir)
+                                    System.IO.File.Move(nameFile, OKFile)
                                     Programs.CreateListProgram(.ListViewMenu, .ImageList1, pr.ParentID, True)
                                     ' Items(0) is selected after the list is rebuilt. UpdateIsOn
                                     ' runs last, so an exception in these list steps leaves the
@@ -293,7 +292,7 @@ Partial Public Class MainForm
                                     Dim fs As StreamWriter
                                     ' AppendText creates Прочти.txt if missing, so the Error log
                                     ' gains one line per failed package.
-                                    fs = File.AppendText(ErrorDir)
+                                    fs = File.AppendText(FileTextError)
                                     fs.WriteLine("Error. Date: " & Now & ". File: " & nameFile)
                                     fs.Flush()
                                     fs.Close()
