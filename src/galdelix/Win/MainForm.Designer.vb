@@ -33,7 +33,7 @@ Partial Class MainForm
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.РазработчикToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WwwselsatoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripTextBox1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ФайлToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuExit = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuAbout = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuSite = New System.Windows.Forms.ToolStripMenuItem()
@@ -127,12 +127,12 @@ Partial Class MainForm
         Me.WwwselsatoToolStripMenuItem.Name = "WwwselsatoToolStripMenuItem"
         Me.WwwselsatoToolStripMenuItem.Size = New System.Drawing.Size(32, 19)
         '
-        'ToolStripTextBox1
+        'ФайлToolStripMenuItem
         '
-        Me.ToolStripTextBox1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuExit})
-        Me.ToolStripTextBox1.Name = "ToolStripTextBox1"
-        Me.ToolStripTextBox1.Size = New System.Drawing.Size(45, 20)
-        Me.ToolStripTextBox1.Text = "Файл"
+        Me.ФайлToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuExit})
+        Me.ФайлToolStripMenuItem.Name = "ФайлToolStripMenuItem"
+        Me.ФайлToolStripMenuItem.Size = New System.Drawing.Size(45, 20)
+        Me.ФайлToolStripMenuItem.Text = "Файл"
         '
         'MenuExit
         '
@@ -509,7 +509,7 @@ Partial Class MainForm
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents РазработчикToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WwwselsatoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripTextBox1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ФайлToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuExit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuAbout As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuSite As System.Windows.Forms.ToolStripMenuItem
