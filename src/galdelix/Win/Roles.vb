@@ -65,8 +65,7 @@ Public Class Roles
                     Dim rx As New System.Text.RegularExpressions.Regex("<>(.*?);", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
                     Dim mt As System.Text.RegularExpressions.Match = rx.Match(ListData)
                     Do While mt.Success
-                        Dim res = IsMember(Flag, Trim(mt.Groups(1).Value))
-                        If res Then
+                        If IsMember(Flag, Trim(mt.Groups(1).Value)) Then
                             VerifyRole = False
                             Exit Function
                         End If

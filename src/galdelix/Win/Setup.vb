@@ -121,8 +121,7 @@ Public Class Setup
             IsUpdateExists = False
             If ProgramID <> 0 Then
                 SetFileZIP(ProgramID)
-                Dim ob As Long = CompareManifest(ZipFileIN, ZipFileOUT)
-                If ob = 1 Then IsUpdateExists = True
+                If CompareManifest(ZipFileIN, ZipFileOUT) = 1 Then IsUpdateExists = True
             End If
         Catch ex As Exception
             MyLog.AddLog(ex, "Ошибка")
