@@ -121,8 +121,7 @@ Public Class Setup
             IsUpdateExists = False
             If ProgramID <> 0 Then
                 SetFileZIP(ProgramID)
-                Dim ob As Long = CompareManifest(ZipFileIN, ZipFileOUT)
-                If ob = 1 Then IsUpdateExists = True
+                If CompareManifest(ZipFileIN, ZipFileOUT) = 1 Then IsUpdateExists = True
             End If
         Catch ex As Exception
             MyLog.AddLog(ex, "Ошибка")
@@ -186,7 +185,7 @@ Public Class Setup
                     With MyShortcut
                         .TargetPath = TargetPath
                         .Arguments = Arguments
-                        .WindowStyle = CInt(WindowStyle)
+                        .WindowStyle = WindowStyle
                         '         1. Open normal window  ( WindowStyle = 1 )
                         '         3. Open Maximized window  ( WindowStyle = 3 )
                         '         7. Open Minimized window  ( WindowStyle = 7 )
@@ -300,8 +299,7 @@ L0:
     End Function
     Public Shared Function GetZipFileName(Prog As MyPrograms.ProgramFilesRow)
         Dim FolderName As String = GetFolder(Prog.FolderAppID)
-        Dim strfile As Object = IO.Path.Combine(FolderName, Prog.FileZip)
-        Return strfile
+        Return IO.Path.Combine(FolderName, Prog.FileZip)
     End Function
 #End Region
 
@@ -696,7 +694,7 @@ setbyip:
                 Dim MyHttpWebRequest As HttpWebRequest = CType(HttpWebRequest.Create(strFileName), HttpWebRequest)
                 MyHttpWebRequest.Timeout = 10000
                 Dim MyHttpWebResponse As HttpWebResponse = CType(MyHttpWebRequest.GetResponse, HttpWebResponse)
-                LastWriteTime = CType(MyHttpWebResponse.LastModified, Date)
+                LastWriteTime = MyHttpWebResponse.LastModified
                 MyHttpWebResponse.Close()
                 MyHttpWebRequest.Abort()
                 Return True
