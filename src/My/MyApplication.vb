@@ -60,7 +60,7 @@ Namespace My
                         ' the newer executable starts with the same arguments, those with spaces
                         ' quoted.
                         e.Cancel = True
-                        Dim args = String.Join(" ", My.Application.CommandLineArgs.Select(Function(a) If(a.Contains(" "), """" & a & """", a)))
+                        Dim args = galdelix.Win.Setup.QuotedCommandLine()
                         System.Windows.Forms.Application.Exit()
                         Process.Start(file_Upd, args)
                         MyLog.AddLog(TraceEventType.Information, "Перезагрузка интерфейса. MyApplication_Startup()", "Загружен файл:" & file_Upd)

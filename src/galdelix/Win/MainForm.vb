@@ -427,7 +427,7 @@ Partial Public Class MainForm
             ' My.Application.CommandLineArgs excludes the exe path, so only the original switches
             ' are passed on, those with spaces quoted.
             Dim fileExe As String = System.IO.Path.GetDirectoryName(Setup.File_Exe) & "\" & Setup.GetLastFile("", "ByName", "*.exe")
-            Dim strArgs As String = String.Join(" ", My.Application.CommandLineArgs.Select(Function(a) If(a.Contains(" "), """" & a & """", a)))
+            Dim strArgs As String = Setup.QuotedCommandLine()
             System.Diagnostics.Process.Start(fileExe, strArgs)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Администратор")
@@ -437,7 +437,7 @@ Partial Public Class MainForm
     Private Sub Update_Reload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Update_Reload.Click
         Application.Exit()
         Dim fileExe As String = System.IO.Path.GetDirectoryName(Setup.File_Exe) & "\" & Setup.GetLastFile("", "ByName", "*.exe")
-        Dim strArgs As String = String.Join(" ", My.Application.CommandLineArgs.Select(Function(a) If(a.Contains(" "), """" & a & """", a)))
+        Dim strArgs As String = Setup.QuotedCommandLine()
         System.Diagnostics.Process.Start(fileExe, strArgs)
     End Sub
 

@@ -632,6 +632,10 @@ setbyip:
                 MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
+    ''' <summary>The catalog's own arguments joined for a relaunch, those with spaces quoted.</summary>
+    Public Shared Function QuotedCommandLine() As String
+        Return String.Join(" ", My.Application.CommandLineArgs.Select(Function(a) If(a.Contains(" "), """" & a & """", a)))
+    End Function
     ''' <summary>
     ''' Return the name of the most recent .exe file.
     ''' </summary>
